@@ -141,7 +141,7 @@ HandleError:
 
 #Region "Code Scope: Class Methods"
 
-    Private Sub UserControl_Show()
+    Private Sub UserControl_Show() Handles MyBase.Load
         Dim errorLine As Integer
 
         On Error GoTo HandleError
@@ -177,7 +177,7 @@ HandleError:
         YSUtil_MsgBox("Error occurred at line " & errorLine & ".  Reason: " & Err.Description, MsgBoxResult.Ok, "SaveAsPDF.Show")
     End Sub
 
-    Private Sub UserControl_Terminate()
+    Private Sub UserControl_Terminate() Handles MyBase.Disposed
         m_synchronizeFolderList = Nothing
         m_helpTexts = Nothing
         m_host = Nothing
