@@ -96,7 +96,7 @@ ErrHandler:
         YSUtil_MsgBox("Error occurred at line " & currentLine & ".  Reason: " & Err.Description, MsgBoxResult.Ok, "SaveAsPDF.LoadHelpText")
 
     End Sub
-    Private Sub frmWhenToSave_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmWhenToSave_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmWhenToSave.MouseMove
         Me.HandleMouseMove(frmWhenToSave.Name)
     End Sub
     ''' <summary>
@@ -156,7 +156,7 @@ ErrHandler:
     Private Sub txtSaveBySubject_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveBySubject.MouseMove
         Me.HandleMouseMove(txtSaveBySubject.Name)
     End Sub
-    Private Sub frmFilteringRules_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frmFilteringRules_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frmFilteringRules.MouseMove
         Me.HandleMouseMove(frmFilteringRules.Name)
     End Sub
     ''' <summary>
@@ -182,10 +182,10 @@ ErrHandler:
         Me.HandleMouseMove(txtAttachmentsSaveFolder.Name)
     End Sub
 
-    Private Sub cmdSaveFolder_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub cmdSaveFolder_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdSaveFolder.MouseMove
         Me.HandleMouseMove(cmdSaveFolder.Name)
     End Sub
-    Private Sub frameSaveOptions_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef X As Single, ByRef Y As Single)
+    Private Sub frameSaveOptions_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles frameSaveOptions.MouseMove
         Me.HandleMouseMove(frameSaveOptions.Name)
     End Sub
     Private Sub chkAutomaticRename_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkAutomaticRename.MouseMove
