@@ -45,6 +45,7 @@ Public Class HostForm
     Protected Overrides Sub OnShown(ByVal e As EventArgs)
         MyBase.OnShown(e)
         m_page.SetHost(Me)
+        OnStatusChange()
     End Sub
 
     Public ReadOnly Property Page As IModulePropAPI
