@@ -76,8 +76,20 @@ Public MustInherit Class PageTest
         Return CType(root.Controls.Find(name, True).Single(), T)
     End Function
 
+    ''' <summary>Clicks the button, on its tab brought to the front first as a user does.</summary>
     Protected Shared Sub Click(ByVal root As Control, ByVal name As String)
-        Find(Of Button)(root, name).PerformClick()
+        Dim button As Button = Find(Of Button)(root, name)
+        Dim parent As Control = button.Parent
+        Do Until parent Is Nothing
+            If TypeOf parent Is TabPage Then CType(parent.Parent, TabControl).SelectedTab = CType(parent, TabPage)
+            parent = parent.Parent
+        Loop
+        button.PerformClick()
+    End Sub
+
+    ''' <summary>Checks or clears the box as a click on it does (through its CheckState).</summary>
+    Protected Shared Sub Check(ByVal root As Control, ByVal name As String, Optional ByVal checked As Boolean = True)
+        Find(Of CheckBox)(root, name).CheckState = If(checked, CheckState.Checked, CheckState.Unchecked)
     End Sub
 
     ''' <summary>Raises MouseMove on the control, as the pointer moving over it does.</summary>
@@ -85,6 +97,17 @@ Public MustInherit Class PageTest
         Dim target As Control = root.Controls.Find(name, True).Single()
         GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).
             Invoke(target, {New MouseEventArgs(MouseButtons.None, 0, 2, 2, 0)})
+    End Sub
+
+    ''' <summary>Selects the folders (paths inside the store) in the folder picker and presses OK.</summary>
+    Protected Shared Sub PickFolders(ByVal picker As Form, ByVal ParamArray folders As String())
+        Dim list As ListBox = DialogAnswers.AllControls(picker).OfType(Of ListBox)().Single()
+        list.ClearSelected()
+        For i As Integer = 0 To list.Items.Count - 1
+            Dim shown As String = CStr(list.Items(i))
+            If folders.Any(Function(f) shown.EndsWith("\" & f)) Then list.SetSelected(i, True)
+        Next
+        DialogAnswers.Press(picker, "OK")
     End Sub
 
     Protected Shared Function HotHelp(ByVal host As HostForm) As String
@@ -136,9 +159,9 @@ Public Class DialogAnswers
                       End Sub)
     End Function
 
-    ''' <summary>The next dialog is a form of the type name (or with the caption): act on it.</summary>
-    Public Function Dialog(ByVal typeNameOrCaption As String, ByVal act As Action(Of Form)) As DialogAnswers
-        Return Expect(Function(f) f.GetType().Name = typeNameOrCaption OrElse f.Text = typeNameOrCaption, act)
+    ''' <summary>The next dialog is a form of the type name, or with the text as caption or label: act on it.</summary>
+    Public Function Dialog(ByVal shown As String, ByVal act As Action(Of Form)) As DialogAnswers
+        Return Expect(Function(f) f.GetType().Name = shown OrElse f.Text = shown OrElse AllControls(f).OfType(Of Label)().Any(Function(l) l.Text = shown), act)
     End Function
 
     Public ReadOnly Property AllAnswered As Boolean
