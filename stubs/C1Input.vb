@@ -15,6 +15,19 @@ Namespace C1.Win.C1Input
 
         Public Property VisualStyleBaseStyle As VisualStyle
 
+        ''' <summary>
+        ''' Runs the Click handlers before the button's DialogResult closes its dialog, as WinForms
+        ''' does on Windows; Mono's Button sets the form's DialogResult, which closes it, first.
+        ''' </summary>
+        Protected Overrides Sub OnClick(ByVal e As EventArgs)
+            Dim result As System.Windows.Forms.DialogResult = DialogResult
+            DialogResult = System.Windows.Forms.DialogResult.None
+            MyBase.OnClick(e)
+            DialogResult = result
+            Dim dialog As Form = FindForm()
+            If result <> System.Windows.Forms.DialogResult.None AndAlso dialog IsNot Nothing AndAlso dialog.Visible Then dialog.DialogResult = result
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

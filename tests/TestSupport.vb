@@ -199,7 +199,7 @@ Public Class DialogAnswers
                                                Try
                                                    stepToTake.Value.Invoke(current)
                                                Catch ex As Exception
-                                                   Unexpected.Add("The step on " & current.Text & " failed: " & ex.Message)
+                                                   Unexpected.Add("The step on " & current.Text & " failed: " & ex.ToString())
                                                    current.Close()
                                                End Try
                                            End Sub))
