@@ -15,17 +15,30 @@ Namespace C1.Win.C1Input
 
         Public Property VisualStyleBaseStyle As VisualStyle
 
+        Private Shared ReadOnly s_clicking As New List(Of Form)
+        Private Shared ReadOnly s_closing As New Dictionary(Of Form, System.Windows.Forms.DialogResult)
+
         ''' <summary>
-        ''' Runs the Click handlers before the button's DialogResult closes its dialog, as WinForms
-        ''' does on Windows; Mono's Button sets the form's DialogResult, which closes it, first.
+        ''' Runs the Click handlers before the button's DialogResult closes its dialog, and closes it
+        ''' only once every click on that dialog has returned, as WinForms does on Windows (its modal
+        ''' loop reads the result then). Mono's Button closes the dialog at once, before the handlers.
         ''' </summary>
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
+            Dim dialog As Form = FindForm()
             Dim result As System.Windows.Forms.DialogResult = DialogResult
             DialogResult = System.Windows.Forms.DialogResult.None
-            MyBase.OnClick(e)
-            DialogResult = result
-            Dim dialog As Form = FindForm()
-            If result <> System.Windows.Forms.DialogResult.None AndAlso dialog IsNot Nothing AndAlso dialog.Visible Then dialog.DialogResult = result
+            s_clicking.Add(dialog)
+            Try
+                MyBase.OnClick(e)
+            Finally
+                s_clicking.RemoveAt(s_clicking.Count - 1)
+                DialogResult = result
+            End Try
+            If dialog Is Nothing Then Exit Sub
+            If result <> System.Windows.Forms.DialogResult.None Then s_closing(dialog) = result
+            If s_clicking.Contains(dialog) OrElse Not s_closing.TryGetValue(dialog, result) Then Exit Sub
+            s_closing.Remove(dialog)
+            If dialog.Visible Then dialog.DialogResult = result
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
