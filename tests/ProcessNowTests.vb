@@ -6,11 +6,11 @@ Imports SaveAsPDF.SaveAsPDFShared
 Public Class ProcessNowTests
     Inherits PageTest
 
-    Private Shared Function PdfText(ByVal file As String) As String
-        Dim start As New ProcessStartInfo("pdftotext", """" & file & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False}
-        Using pdftotext As Process = Process.Start(start)
-            Dim text As String = pdftotext.StandardOutput.ReadToEnd()
-            pdftotext.WaitForExit()
+    Private Shared Function PdfText(ByVal file As String, Optional ByVal tool As String = "pdftotext") As String
+        Dim start As New ProcessStartInfo(tool, """" & file & """" & If(tool = "pdftotext", " -", "")) With {.RedirectStandardOutput = True, .UseShellExecute = False}
+        Using poppler As Process = Process.Start(start)
+            Dim text As String = poppler.StandardOutput.ReadToEnd()
+            poppler.WaitForExit()
             Return text
         End Using
     End Function
@@ -164,6 +164,33 @@ Public Class ProcessNowTests
         Setting("AutomaticRename") = "0"
         Setting("ImitateOutlookFolders") = "0"
         Assert.Equal(Path.Combine(PdfFolder, "Report- Q4.pdf"), manager.SaveEmailAsPDF(mails(1)))
+    End Sub
+
+    <Fact>
+    Public Sub ThePdfFollowsTheContentChoicesAndDeleteMovesTheMailAway()
+        WriteMail("Inbox", "1.eml", "Minutes", "Anna Berg <anna@example.com>", String.Join(vbLf, Enumerable.Range(1, 80).Select(Function(n) "Point " & n)))
+        Setting("UserSelectedSaveFolder") = PdfFolder
+        Setting("AutomaticRename") = "0"
+        Setting("RemoveEmailHeaderWanted") = "1"
+        Setting("AccountNameWanted") = "True"
+        Setting("PageNumbersWanted") = "1"
+        Setting("PaperSize") = "7"
+        Setting("PDFVersion") = "v1.5"
+        Setting("CompressionLevel") = "Lowest"
+        Setting("PostProcess") = "2"
+
+        Dim pdf As String = New CSaveManager().SaveEmailAsPDF(Inbox()(1))
+
+        Dim text As String = PdfText(pdf)
+        Assert.StartsWith("Mailbox", text)
+        Assert.DoesNotContain("Subject:", text)
+        Assert.Contains("Point 80", text)
+        Assert.Contains("Page 2 of 2", text)
+        Dim info As String = PdfText(pdf, "pdfinfo")
+        Assert.Matches("Page size: +595 x 842 pts \(A4\)", info)
+        Assert.Matches("PDF version: +1.5", info)
+        Assert.True(File.Exists(Path.Combine(Store, "Deleted Items", "1.eml")))
+        Assert.Equal(0, Inbox().Count)
     End Sub
 
 End Class
