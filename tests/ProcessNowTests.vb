@@ -167,6 +167,30 @@ Public Class ProcessNowTests
     End Sub
 
     <Fact>
+    Public Sub AfterASaveTheProgramMovesThePdfOrRunsTheCommandLine()
+        Dim pdf As String = Path.Combine(PdfFolder, "Saved mail.pdf")
+        Dim destination As String = Path.Combine(Root, "destination")
+        Directory.CreateDirectory(destination)
+        File.WriteAllText(pdf, "%PDF")
+        Setting("DOSSelectedOption") = "1"
+        Setting("DOSCommand") = "Move"
+        Setting("DOSDestinationPath") = destination
+        GlobalShared.ExecuteProgram(pdf)
+        Assert.False(File.Exists(pdf))
+        Assert.True(File.Exists(Path.Combine(destination, "Saved mail.pdf")))
+
+        Dim ran As String = Path.Combine(Root, "ran.pdf")
+        Setting("DOSSelectedOption") = "0"
+        Setting("ExecuteCommandLine") = "/bin/cp %1 " & ran
+        GlobalShared.ExecuteProgram(Path.Combine(destination, "Saved mail.pdf"))
+        Dim deadline As Date = Now.AddSeconds(10)
+        Do Until File.Exists(ran) OrElse Now > deadline
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.True(File.Exists(ran))
+    End Sub
+
+    <Fact>
     Public Sub ThePdfFollowsTheContentChoicesAndDeleteMovesTheMailAway()
         WriteMail("Inbox", "1.eml", "Minutes", "Anna Berg <anna@example.com>", String.Join(vbLf, Enumerable.Range(1, 80).Select(Function(n) "Point " & n)))
         Setting("UserSelectedSaveFolder") = PdfFolder
