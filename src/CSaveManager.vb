@@ -91,9 +91,9 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
             Dim folder As String = GetSetting(YSUtil_GetAppTitle(), Section, "UserSelectedSaveFolder", YSUtil_GetUserDefaultFolder(False) & "Saved PDFs")
             folder = folder.Replace("\"c, Path.DirectorySeparatorChar)
             If CBool(GetSetting(YSUtil_GetAppTitle(), Section, "ImitateOutlookFolders", "1")) Then
-                Dim outlookFolders As String() = CStr(mail.Parent.FolderPath).TrimStart("\"c).Split("\"c)
+                Dim folderNames As String() = OutlookFolders(mail)
                 Dim skip As Integer = If(CBool(GetSetting(YSUtil_GetAppTitle(), Section, "IncludeMailboxName", "1")), 0, 1)
-                For Each outlookFolder As String In outlookFolders.Skip(skip)
+                For Each outlookFolder As String In folderNames.Skip(skip)
                     folder = Path.Combine(folder, YSUtil_NormalizePath(outlookFolder, "-"))
                 Next
             End If
@@ -129,7 +129,7 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
         Private Sub WritePdf(ByVal mail As Outlook.MailItem, ByVal fileName As String)
             Dim lines As New List(Of String)
             If CBool(GetSetting(YSUtil_GetAppTitle(), Section, "AccountNameWanted", "False")) Then
-                lines.Add(CStr(mail.Parent.FolderPath).TrimStart("\"c).Split("\"c)(0))
+                lines.Add(OutlookFolders(mail)(0))
                 lines.Add("")
             End If
             If Not CBool(GetSetting(YSUtil_GetAppTitle(), Section, "RemoveEmailHeaderWanted", "False")) Then
@@ -185,6 +185,11 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
                 document.Save(fileName)
             End Using
         End Sub
+
+        ''' <summary>The mailbox and folder names of the mail's Outlook folder, from "\\Mailbox\Inbox\Sub".</summary>
+        Private Shared Function OutlookFolders(ByVal mail As Outlook.MailItem) As String()
+            Return CStr(mail.Parent.FolderPath).TrimStart("\"c).Split("\"c)
+        End Function
 
         Private Shared Function Wrap(ByVal gfx As XGraphics, ByVal text As String, ByVal font As XFont, ByVal width As Double) As List(Of String)
             Dim result As New List(Of String)
