@@ -2,7 +2,8 @@
 ' not rebuilt: this is a small mail store on disk. The folder named by the environment variable
 ' OUTLOOK_STORE is the store; each sub-folder is an Outlook folder (nested folders are child
 ' folders) and each *.eml file in one is a mail item: header lines (Subject, From, To, Date and the
-' optional Categories and Unread), a blank line, then the body. categories.txt at the store's root
+' optional Categories, Unread and Attachments), a blank line, then the body. A mail's attachments are
+' files in its own folder, named on its Attachments line (separated by ";"). categories.txt at the store's root
 ' lists the master categories, one a line. A folder's EntryID is its path inside the store
 ' ("Inbox\Sub"), its StoreID the store's name.
 Imports System.Globalization
@@ -166,40 +167,55 @@ Namespace Microsoft.Office.Interop.Outlook
         End Sub
     End Class
 
-    Public Class Folders
-        Implements IEnumerable(Of MAPIFolder)
+    ''' <summary>A collection as in Outlook: Count, Item from 1, and For Each.</summary>
+    Public Class OutlookCollection(Of T)
+        Implements IEnumerable(Of T)
 
-        Private ReadOnly m_folders As List(Of MAPIFolder)
+        Protected ReadOnly m_items As List(Of T)
 
-        Friend Sub New(ByVal folders As IEnumerable(Of MAPIFolder))
-            m_folders = folders.ToList()
+        Friend Sub New(ByVal items As IEnumerable(Of T))
+            m_items = items.ToList()
         End Sub
 
         Public ReadOnly Property Count As Integer
             Get
-                Return m_folders.Count
+                Return m_items.Count
             End Get
         End Property
 
-        ''' <summary>By 1-based position or by name; raises an error when there is no such folder.</summary>
-        Default Public ReadOnly Property Item(ByVal index As Object) As MAPIFolder
+        Default Public Overridable ReadOnly Property Item(ByVal index As Object) As T
             Get
-                If TypeOf index Is String Then
-                    Dim found As MAPIFolder = m_folders.FirstOrDefault(Function(f) String.Equals(f.Name, CStr(index), StringComparison.OrdinalIgnoreCase))
-                    If found Is Nothing Then Throw New ArgumentException("There is no folder named " & CStr(index) & ".")
-                    Return found
-                End If
-                Return m_folders(CInt(index) - 1)
+                Return m_items(CInt(index) - 1)
             End Get
         End Property
 
-        Public Function GetEnumerator() As IEnumerator(Of MAPIFolder) Implements IEnumerable(Of MAPIFolder).GetEnumerator
-            Return m_folders.GetEnumerator()
+        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
+            Return m_items.GetEnumerator()
         End Function
 
         Private Function GetEnumeratorObject() As IEnumerator Implements IEnumerable.GetEnumerator
             Return GetEnumerator()
         End Function
+    End Class
+
+    Public Class Folders
+        Inherits OutlookCollection(Of MAPIFolder)
+
+        Friend Sub New(ByVal folders As IEnumerable(Of MAPIFolder))
+            MyBase.New(folders)
+        End Sub
+
+        ''' <summary>By 1-based position or by name; raises an error when there is no such folder.</summary>
+        Default Public Overrides ReadOnly Property Item(ByVal index As Object) As MAPIFolder
+            Get
+                If TypeOf index Is String Then
+                    Dim found As MAPIFolder = m_items.FirstOrDefault(Function(f) String.Equals(f.Name, CStr(index), StringComparison.OrdinalIgnoreCase))
+                    If found Is Nothing Then Throw New ArgumentException("There is no folder named " & CStr(index) & ".")
+                    Return found
+                End If
+                Return MyBase.Item(index)
+            End Get
+        End Property
     End Class
 
     ''' <summary>The mails of a folder as they were when the collection was taken.</summary>
@@ -238,6 +254,7 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Property ReceivedTime As Date
         Public Property Categories As String = ""
         Public Property UnRead As Boolean = True
+        Private m_attachmentNames As New List(Of String)
 
         Friend Sub New(ByVal file As String, ByVal folder As MAPIFolder)
             m_file = file
@@ -255,6 +272,7 @@ Namespace Microsoft.Office.Interop.Outlook
                         Case "date" : ReceivedTime = Date.Parse(value, CultureInfo.InvariantCulture)
                         Case "categories" : Categories = value
                         Case "unread" : UnRead = Boolean.Parse(value)
+                        Case "attachments" : m_attachmentNames = value.Split(";"c).Select(Function(name) name.Trim()).Where(Function(name) name <> "").ToList()
                         Case "from"
                             Dim sender As Match = Regex.Match(value, "^(.*?)\s*<([^>]*)>$")
                             SenderName = If(sender.Success, sender.Groups(1).Value.Trim(""""c), value)
@@ -272,6 +290,12 @@ Namespace Microsoft.Office.Interop.Outlook
             End Get
         End Property
 
+        Public ReadOnly Property Attachments As Attachments
+            Get
+                Return New Attachments(m_attachmentNames.Select(Function(name) New Attachment(IO.Path.Combine(m_folder.FolderDirectory, name))))
+            End Get
+        End Property
+
         Public Sub Save()
             Dim header As String() = {
                 "Subject: " & Subject,
@@ -279,24 +303,41 @@ Namespace Microsoft.Office.Interop.Outlook
                 "To: " & [To],
                 "Date: " & ReceivedTime.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture),
                 "Categories: " & Categories,
-                "Unread: " & UnRead,
-                ""}
-            IO.File.WriteAllLines(m_file, header.Concat(Body.Split({vbCrLf, vbLf}, StringSplitOptions.None)))
+                "Unread: " & UnRead}
+            If m_attachmentNames.Count > 0 Then header = header.Concat({"Attachments: " & String.Join("; ", m_attachmentNames)}).ToArray()
+            IO.File.WriteAllLines(m_file, header.Concat({""}).Concat(Body.Split({vbCrLf, vbLf}, StringSplitOptions.None)))
         End Sub
 
-        ''' <summary>Moves the mail's file into the folder and returns the moved mail.</summary>
+        ''' <summary>
+        ''' Moves the mail's file and its attachments into the folder (a name taken there gets a
+        ''' number) and returns the moved mail.
+        ''' </summary>
         Public Function Move(ByVal destFldr As MAPIFolder) As Object
-            Dim name As String = IO.Path.GetFileNameWithoutExtension(m_file)
-            Dim target As String = IO.Path.Combine(destFldr.FolderDirectory, name & ".eml")
-            Dim n As Integer = 1
-            Do While IO.File.Exists(target)
-                target = IO.Path.Combine(destFldr.FolderDirectory, name & " (" & n & ").eml")
-                n += 1
-            Loop
+            Dim target As String = FreeName(destFldr.FolderDirectory, IO.Path.GetFileName(m_file))
             IO.File.Move(m_file, target)
+            Dim movedNames As List(Of String) = m_attachmentNames.Select(
+                Function(name)
+                    Dim moved As String = FreeName(destFldr.FolderDirectory, name)
+                    IO.File.Move(IO.Path.Combine(m_folder.FolderDirectory, name), moved)
+                    Return IO.Path.GetFileName(moved)
+                End Function).ToList()
             m_file = target
             m_folder = destFldr
+            If Not movedNames.SequenceEqual(m_attachmentNames) Then
+                m_attachmentNames = movedNames
+                Save()
+            End If
             Return Me
+        End Function
+
+        Private Shared Function FreeName(ByVal folder As String, ByVal fileName As String) As String
+            Dim target As String = IO.Path.Combine(folder, fileName)
+            Dim n As Integer = 1
+            Do While IO.File.Exists(target)
+                target = IO.Path.Combine(folder, IO.Path.GetFileNameWithoutExtension(fileName) & " (" & n & ")" & IO.Path.GetExtension(fileName))
+                n += 1
+            Loop
+            Return target
         End Function
 
         ''' <summary>Moves the mail to Deleted Items, or removes it when it is there already.</summary>
@@ -304,9 +345,39 @@ Namespace Microsoft.Office.Interop.Outlook
             Dim deletedItems As MAPIFolder = m_folder.Session.GetDefaultFolder(OlDefaultFolders.olFolderDeletedItems)
             If deletedItems.EntryID = m_folder.EntryID Then
                 IO.File.Delete(m_file)
+                m_attachmentNames.ForEach(Sub(name) IO.File.Delete(IO.Path.Combine(m_folder.FolderDirectory, name)))
             Else
                 Move(deletedItems)
             End If
+        End Sub
+    End Class
+
+    ''' <summary>The attachments of a mail, in the order of its Attachments line.</summary>
+    Public Class Attachments
+        Inherits OutlookCollection(Of Attachment)
+
+        Friend Sub New(ByVal attachments As IEnumerable(Of Attachment))
+            MyBase.New(attachments)
+        End Sub
+    End Class
+
+    ''' <summary>An attachment: a file in the mail's folder.</summary>
+    Public Class Attachment
+        Private ReadOnly m_file As String
+
+        Friend Sub New(ByVal file As String)
+            m_file = file
+        End Sub
+
+        Public ReadOnly Property FileName As String
+            Get
+                Return IO.Path.GetFileName(m_file)
+            End Get
+        End Property
+
+        ''' <summary>Copies the attachment to the path, replacing a file that is there.</summary>
+        Public Sub SaveAsFile(ByVal path As String)
+            IO.File.Copy(m_file, path, True)
         End Sub
     End Class
 
@@ -315,24 +386,11 @@ Namespace Microsoft.Office.Interop.Outlook
     End Class
 
     Public Class Categories
-        Private ReadOnly m_categories As List(Of Category)
+        Inherits OutlookCollection(Of Category)
 
         Friend Sub New(ByVal names As IEnumerable(Of String))
-            m_categories = names.Select(Function(name) New Category With {.Name = name}).ToList()
+            MyBase.New(names.Select(Function(name) New Category With {.Name = name}))
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return m_categories.Count
-            End Get
-        End Property
-
-        ''' <summary>1-based, as in Outlook.</summary>
-        Default Public ReadOnly Property Item(ByVal index As Object) As Category
-            Get
-                Return m_categories(CInt(index) - 1)
-            End Get
-        End Property
     End Class
 
 End Namespace
