@@ -1,5 +1,6 @@
-' The save manager that Process Now drives: the page's filter rules, one PDF for each mail (written
-' with PdfSharpCore), the post-processing and categories after it, and the folder moves and checks.
+' The save manager that Process Now drives: the page's filter rules, the PDFs of each mail and its
+' attachments (written with PdfSharpCore), the post-processing and categories after them, and the
+' folder moves and checks.
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports ElnetoShared
@@ -7,6 +8,9 @@ Imports ElnetoShared.CYSUtil
 Imports Microsoft.Office.Interop
 Imports PdfSharpCore.Drawing
 Imports PdfSharpCore.Pdf
+Imports PdfSharpCore.Pdf.Advanced
+Imports PdfSharpCore.Pdf.Annotations
+Imports PdfSharpCore.Pdf.IO
 
 Namespace Global.SaveAsPDF.SaveAsPDFShared
 
@@ -38,7 +42,7 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
         End Function
 
         Private Function RuleMatches(ByVal rule As String, ByVal ParamArray fields As String()) As Boolean
-            If Not CBool(GetSetting(YSUtil_GetAppTitle(), Section, rule & "Enabled", "0")) Then Return True
+            If Not Wanted(rule & "Enabled", "0") Then Return True
             Dim text As String = GetSetting(YSUtil_GetAppTitle(), Section, rule, "")
             Dim exact As Boolean = text.Length > 1 AndAlso text.StartsWith("""") AndAlso text.EndsWith("""")
             Dim pattern As String = Regex.Escape(If(exact, text.Substring(1, text.Length - 2), text)).Replace("\*", ".*").Replace("\?", ".")
@@ -47,21 +51,54 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
         End Function
 
         ''' <summary>
-        ''' Writes one PDF of the mail and returns its full path, or "" when it could not be saved.
-        ''' A saved mail gets the "Successfully" category and is post-processed (PostProcess: 0 mark
-        ''' read, 1 keep unread, 2 delete); a mail that could not be saved gets the "Unsuccessfully"
-        ''' category.
+        ''' Writes the PDFs of the mail and returns the full path of the mail's own PDF (or, when none is
+        ''' wanted, of its first attachment PDF), or "" when it could not be saved. The mail's PDF
+        ''' (SaveAllAsOneWanted or SaveEmailWanted) holds the email, followed by each attachment with
+        ''' SaveAllAsOneWanted. With SaveAttachmentsWanted each attachment also gets a PDF of its own,
+        ''' with the email before or after it when IncludeEmailWithAttachments. A saved mail gets the
+        ''' "Successfully" category and is post-processed (PostProcess: 0 mark read, 1 keep unread, 2
+        ''' delete); a mail that could not be saved gets the "Unsuccessfully" category.
         ''' </summary>
         Public Function SaveEmailAsPDF(ByVal mail As Outlook.MailItem) As String
             Dim fileName As String = ""
+            Dim documents As New List(Of (Attachment As String, Document As PdfDocument))
             Try
-                fileName = TargetFile(mail)
-                RaiseEvent Progress(fileName)
-                WritePdf(mail, fileName)
+                Dim attachments As List(Of (Name As String, Bytes As Byte())) = ReadAttachments(mail)
+                If Wanted("SaveAllAsOneWanted", "1") OrElse Wanted("SaveEmailWanted", "0") Then
+                    documents.Add((Nothing, NewDocument()))
+                    AddEmail(documents(0).Document, mail)
+                    If Wanted("SaveAllAsOneWanted", "1") Then attachments.ForEach(Sub(a) AddAttachment(documents(0).Document, a.Name, a.Bytes))
+                End If
+                If Wanted("SaveAttachmentsWanted", "0") Then
+                    Dim withEmail As Boolean = Wanted("IncludeEmailWithAttachments", "0")
+                    Dim before As Boolean = GetSetting(YSUtil_GetAppTitle(), Section, "IncludeEmailPosition", "before") = "before"
+                    For Each attachment In attachments
+                        Dim document As PdfDocument = NewDocument()
+                        documents.Add((attachment.Name, document))
+                        If withEmail AndAlso before Then AddEmail(document, mail)
+                        AddAttachment(document, attachment.Name, attachment.Bytes)
+                        If withEmail AndAlso Not before Then AddEmail(document, mail)
+                    Next
+                End If
+                If documents.Count = 0 Then Throw New InvalidOperationException("no PDF is wanted for this mail")
+
+                For Each target In documents
+                    Dim pdfFile As String = If(target.Attachment Is Nothing,
+                        TargetFile(mail, GetSetting(YSUtil_GetAppTitle(), Section, "UserSelectedSaveFolder", YSUtil_GetUserDefaultFolder(False) & "Saved PDFs"),
+                                   mail.Subject, If(attachments.Count = 0, "", attachments(0).Name)),
+                        TargetFile(mail, GetSetting(YSUtil_GetAppTitle(), Section, "AttachmentsSavePath", YSUtil_GetUserDefaultFolder(False) & "Saved PDFs"),
+                                   target.Attachment, target.Attachment))
+                    If fileName = "" Then fileName = pdfFile
+                    RaiseEvent Progress(pdfFile)
+                    NumberPages(target.Document)
+                    target.Document.Save(pdfFile)
+                Next
             Catch ex As Exception
                 WriteToLog("SaveEmail", "Could not save '" & mail.Subject & "' as " & fileName & ": " & ex.Message)
                 AddCategory(mail, GetSetting(YSUtil_GetAppTitle(), Section, "PrintFailureCategory", ""))
                 Return ""
+            Finally
+                documents.ForEach(Sub(d) d.Document.Dispose())
             End Try
 
             WriteToLog("SaveEmail", "Saved '" & mail.Subject & "' as " & fileName)
@@ -76,6 +113,24 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
             Return fileName
         End Function
 
+        Private Shared Function Wanted(ByVal key As String, ByVal defaultValue As String) As Boolean
+            Return CBool(GetSetting(YSUtil_GetAppTitle(), Section, key, defaultValue))
+        End Function
+
+        Private Shared Function ReadAttachments(ByVal mail As Outlook.MailItem) As List(Of (Name As String, Bytes As Byte()))
+            Dim result As New List(Of (Name As String, Bytes As Byte()))
+            For Each attachment As Outlook.Attachment In mail.Attachments
+                Dim copy As String = Path.GetTempFileName()
+                Try
+                    attachment.SaveAsFile(copy)
+                    result.Add((attachment.FileName, File.ReadAllBytes(copy)))
+                Finally
+                    File.Delete(copy)
+                End Try
+            Next
+            Return result
+        End Function
+
         Private Sub AddCategory(ByVal mail As Outlook.MailItem, ByVal category As String)
             If category = "" OrElse mail.Categories.Split(";"c).Any(Function(c) c.Trim() = category) Then Exit Sub
             mail.Categories = If(mail.Categories = "", category, mail.Categories & "; " & category)
@@ -83,24 +138,24 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
         End Sub
 
         ''' <summary>
-        ''' UserSelectedSaveFolder, then (ImitateOutlookFolders) the mail's Outlook folders, the
-        ''' mailbox first only with IncludeMailboxName; the name from the rename template or the
-        ''' subject, and with OverwriteWanted 0 the next free name.
+        ''' The folder (UserSelectedSaveFolder or AttachmentsSavePath), then (ImitateOutlookFolders) the
+        ''' mail's Outlook folders, the mailbox first only with IncludeMailboxName; the name from the
+        ''' rename template (with the attachment name) or the plain name, and with OverwriteWanted 0
+        ''' the next free name.
         ''' </summary>
-        Private Function TargetFile(ByVal mail As Outlook.MailItem) As String
-            Dim folder As String = GetSetting(YSUtil_GetAppTitle(), Section, "UserSelectedSaveFolder", YSUtil_GetUserDefaultFolder(False) & "Saved PDFs")
+        Private Function TargetFile(ByVal mail As Outlook.MailItem, ByVal folder As String, ByVal plainName As String, ByVal attachmentName As String) As String
             folder = folder.Replace("\"c, Path.DirectorySeparatorChar)
-            If CBool(GetSetting(YSUtil_GetAppTitle(), Section, "ImitateOutlookFolders", "1")) Then
+            If Wanted("ImitateOutlookFolders", "1") Then
                 Dim folderNames As String() = OutlookFolders(mail)
-                Dim skip As Integer = If(CBool(GetSetting(YSUtil_GetAppTitle(), Section, "IncludeMailboxName", "1")), 0, 1)
+                Dim skip As Integer = If(Wanted("IncludeMailboxName", "1"), 0, 1)
                 For Each outlookFolder As String In folderNames.Skip(skip)
                     folder = Path.Combine(folder, YSUtil_NormalizePath(outlookFolder, "-"))
                 Next
             End If
             Directory.CreateDirectory(folder)
 
-            Dim name As String = mail.Subject
-            If CBool(GetSetting(YSUtil_GetAppTitle(), Section, "AutomaticRename", "1")) Then
+            Dim name As String = plainName
+            If Wanted("AutomaticRename", "1") Then
                 Dim received As String = mail.ReceivedTime.ToString(GetSetting(YSUtil_GetAppTitle(), Section, "AutomaticRenameDateTimeFormat", "MM/dd/yyyy h:mm tt"))
                 name = GetSetting(YSUtil_GetAppTitle(), Section, "AutomaticRenameKeywords", "<subject> - <received date>")
                 name = Replace(name, "<subject>", mail.Subject, Compare:=CompareMethod.Text)
@@ -108,6 +163,7 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
                 name = Replace(name, "<sender address>", mail.SenderEmailAddress, Compare:=CompareMethod.Text)
                 name = Replace(name, "<to>", mail.To, Compare:=CompareMethod.Text)
                 name = Replace(name, "<received date>", received, Compare:=CompareMethod.Text)
+                name = Replace(name, "<attachment name>", attachmentName, Compare:=CompareMethod.Text)
             End If
             name = YSUtil_NormalizePath(name, "-")
 
@@ -122,68 +178,119 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
             Return target
         End Function
 
-        ''' <summary>
-        ''' The mailbox name (AccountNameWanted), the header (unless RemoveEmailHeaderWanted) and the
-        ''' body, wrapped over as many pages as it takes, with page numbers when PageNumbersWanted.
-        ''' </summary>
-        Private Sub WritePdf(ByVal mail As Outlook.MailItem, ByVal fileName As String)
+        ''' <summary>A PDF with the version (PDFVersion) and compression (CompressionLevel) chosen.</summary>
+        Private Shared Function NewDocument() As PdfDocument
+            Dim document As New PdfDocument()
+            Select Case GetSetting(YSUtil_GetAppTitle(), Section, "PDFVersion", "Default")
+                Case "v1.4" : document.Version = 14
+                Case "v1.5" : document.Version = 15
+                Case "v1.6" : document.Version = 16
+            End Select
+            Select Case GetSetting(YSUtil_GetAppTitle(), Section, "CompressionLevel", "Default")
+                Case "Best" : document.Options.FlateEncodeMode = PdfFlateEncodeMode.BestCompression
+                Case "Low" : document.Options.FlateEncodeMode = PdfFlateEncodeMode.BestSpeed
+                Case "Lowest"
+                    document.Options.CompressContentStreams = False
+                    document.Options.NoCompression = True
+            End Select
+            Return document
+        End Function
+
+        ''' <summary>A page of the paper size chosen (PaperSize: 7 is A4, else Letter).</summary>
+        Private Shared Function NewPage(ByVal document As PdfDocument) As PdfPage
+            Dim page As PdfPage = document.AddPage()
+            page.Size = If(GetSetting(YSUtil_GetAppTitle(), Section, "PaperSize", "2") = "7", PdfSharpCore.PageSize.A4, PdfSharpCore.PageSize.Letter)
+            Return page
+        End Function
+
+        ''' <summary>The mailbox name (AccountNameWanted), the header (unless RemoveEmailHeaderWanted) and the body.</summary>
+        Private Shared Sub AddEmail(ByVal document As PdfDocument, ByVal mail As Outlook.MailItem)
             Dim lines As New List(Of String)
-            If CBool(GetSetting(YSUtil_GetAppTitle(), Section, "AccountNameWanted", "False")) Then
+            If Wanted("AccountNameWanted", "False") Then
                 lines.Add(OutlookFolders(mail)(0))
                 lines.Add("")
             End If
-            If Not CBool(GetSetting(YSUtil_GetAppTitle(), Section, "RemoveEmailHeaderWanted", "False")) Then
+            If Not Wanted("RemoveEmailHeaderWanted", "False") Then
                 lines.Add("From: " & mail.SenderName & " <" & mail.SenderEmailAddress & ">")
                 lines.Add("To: " & mail.To)
                 lines.Add("Subject: " & mail.Subject)
                 lines.Add("Received: " & mail.ReceivedTime.ToString())
                 lines.Add("")
             End If
-            lines.AddRange(mail.Body.Replace(vbTab, "    ").Split({vbCrLf, vbLf}, StringSplitOptions.None))
+            AddText(document, lines, mail.Body)
+        End Sub
 
-            Using document As New PdfDocument()
-                Select Case GetSetting(YSUtil_GetAppTitle(), Section, "PDFVersion", "Default")
-                    Case "v1.4" : document.Version = 14
-                    Case "v1.5" : document.Version = 15
-                    Case "v1.6" : document.Version = 16
-                End Select
-                Select Case GetSetting(YSUtil_GetAppTitle(), Section, "CompressionLevel", "Default")
-                    Case "Best" : document.Options.FlateEncodeMode = PdfFlateEncodeMode.BestCompression
-                    Case "Low" : document.Options.FlateEncodeMode = PdfFlateEncodeMode.BestSpeed
-                    Case "Lowest"
-                        document.Options.CompressContentStreams = False
-                        document.Options.NoCompression = True
-                End Select
-                Dim paperSize As PdfSharpCore.PageSize = If(GetSetting(YSUtil_GetAppTitle(), Section, "PaperSize", "2") = "7", PdfSharpCore.PageSize.A4, PdfSharpCore.PageSize.Letter)
-                Dim pageNumbers As Boolean = CBool(GetSetting(YSUtil_GetAppTitle(), Section, "PageNumbersWanted", "False"))
-                Dim font As New XFont("DejaVu Sans", 10)
-
-                Dim page As PdfPage = document.AddPage()
-                page.Size = paperSize
-                Dim gfx As XGraphics = XGraphics.FromPdfPage(page)
-                Dim wrapped As List(Of String) = lines.SelectMany(Function(line) Wrap(gfx, line, font, page.Width.Point - 2 * Margin)).ToList()
-                Dim lineHeight As Double = font.GetHeight()
-                Dim perPage As Integer = CInt(Math.Floor((page.Height.Point - 2 * Margin) / lineHeight))
-                Dim pageCount As Integer = CInt(Math.Ceiling(wrapped.Count / perPage))
-                For pageIndex As Integer = 0 To pageCount - 1
-                    If pageIndex > 0 Then
-                        gfx.Dispose()
-                        page = document.AddPage()
-                        page.Size = paperSize
-                        gfx = XGraphics.FromPdfPage(page)
-                    End If
-                    For i As Integer = 0 To Math.Min(perPage, wrapped.Count - pageIndex * perPage) - 1
-                        Dim text As String = wrapped(pageIndex * perPage + i)
-                        If text <> "" Then gfx.DrawString(text, font, XBrushes.Black, Margin, Margin + (i + 1) * lineHeight)
-                    Next
-                    If pageNumbers Then
-                        gfx.DrawString("Page " & (pageIndex + 1) & " of " & pageCount, font, XBrushes.Black,
-                                       New XRect(0, page.Height.Point - Margin, page.Width.Point, Margin), XStringFormats.Center)
-                    End If
+        ''' <summary>The lines, then the text, wrapped over as many new pages as it takes.</summary>
+        Private Shared Sub AddText(ByVal document As PdfDocument, ByVal lines As List(Of String), ByVal text As String)
+            lines.AddRange(text.Replace(vbTab, "    ").Split({vbCrLf, vbLf}, StringSplitOptions.None))
+            Dim font As New XFont("DejaVu Sans", 10)
+            Dim page As PdfPage = NewPage(document)
+            Dim gfx As XGraphics = XGraphics.FromPdfPage(page)
+            Dim wrapped As List(Of String) = lines.SelectMany(Function(line) Wrap(gfx, line, font, page.Width.Point - 2 * Margin)).ToList()
+            Dim lineHeight As Double = font.GetHeight()
+            Dim perPage As Integer = CInt(Math.Floor((page.Height.Point - 2 * Margin) / lineHeight))
+            For pageIndex As Integer = 0 To CInt(Math.Ceiling(wrapped.Count / perPage)) - 1
+                If pageIndex > 0 Then
+                    gfx.Dispose()
+                    gfx = XGraphics.FromPdfPage(NewPage(document))
+                End If
+                For i As Integer = 0 To Math.Min(perPage, wrapped.Count - pageIndex * perPage) - 1
+                    Dim line As String = wrapped(pageIndex * perPage + i)
+                    If line <> "" Then gfx.DrawString(line, font, XBrushes.Black, Margin, Margin + (i + 1) * lineHeight)
                 Next
-                gfx.Dispose()
-                document.Save(fileName)
-            End Using
+            Next
+            gfx.Dispose()
+        End Sub
+
+        ''' <summary>
+        ''' Transcribes the attachment: a PDF's pages, a text file's text, a PNG or JPEG image on a
+        ''' page of its own. Other files (they need the Office programs) fail to convert. With
+        ''' RawAttachmentsAlwaysWanted, or when it fails and IncludeFailedAttachments, the file is
+        ''' embedded as it is; a failure otherwise raises the error.
+        ''' </summary>
+        Private Shared Sub AddAttachment(ByVal document As PdfDocument, ByVal name As String, ByVal bytes As Byte())
+            If Not Wanted("RawAttachmentsAlwaysWanted", "False") Then
+                Try
+                    Select Case Path.GetExtension(name).ToLowerInvariant()
+                        Case ".pdf"
+                            Using source As PdfDocument = PdfReader.Open(New MemoryStream(bytes), PdfDocumentOpenMode.Import)
+                                For Each page As PdfPage In source.Pages
+                                    document.AddPage(page)
+                                Next
+                            End Using
+                        Case ".txt"
+                            AddText(document, New List(Of String), New StreamReader(New MemoryStream(bytes)).ReadToEnd())
+                        Case ".png", ".jpg", ".jpeg"
+                            Dim page As PdfPage = NewPage(document)
+                            Using image As XImage = XImage.FromStream(Function() New MemoryStream(bytes)), gfx As XGraphics = XGraphics.FromPdfPage(page)
+                                Dim scale As Double = Math.Min(1, Math.Min((page.Width.Point - 2 * Margin) / image.PointWidth, (page.Height.Point - 2 * Margin) / image.PointHeight))
+                                gfx.DrawImage(image, Margin, Margin, image.PointWidth * scale, image.PointHeight * scale)
+                            End Using
+                        Case Else
+                            Throw New NotSupportedException("no program here converts " & name & " to PDF")
+                    End Select
+                    Exit Sub
+                Catch ex As Exception When Wanted("IncludeFailedAttachments", "1")
+                    WriteToLog("SaveEmail", "Could not convert " & name & "; it is included as a raw attachment: " & ex.Message)
+                End Try
+            End If
+            Dim lastPage As PdfPage = If(document.PageCount = 0, NewPage(document), document.Pages(document.PageCount - 1))
+            lastPage.Annotations.Add(New PdfFileAttachmentAnnotation(document) With {
+                .File = New PdfFileSpecification(document, name, New PdfEmbeddedFile(document, bytes, Nothing)),
+                .Rectangle = New PdfRectangle(New XRect(Margin + 24 * lastPage.Annotations.Count, Margin / 2 - 8, 16, 16))})
+        End Sub
+
+        ''' <summary>"Page n of m" under every page when PageNumbersWanted.</summary>
+        Private Shared Sub NumberPages(ByVal document As PdfDocument)
+            If Not Wanted("PageNumbersWanted", "False") Then Exit Sub
+            Dim font As New XFont("DejaVu Sans", 10)
+            For pageIndex As Integer = 0 To document.PageCount - 1
+                Dim page As PdfPage = document.Pages(pageIndex)
+                Using gfx As XGraphics = XGraphics.FromPdfPage(page, XGraphicsPdfPageOptions.Append)
+                    gfx.DrawString("Page " & (pageIndex + 1) & " of " & document.PageCount, font, XBrushes.Black,
+                                   New XRect(0, page.Height.Point - Margin, page.Width.Point, Margin), XStringFormats.Center)
+                End Using
+            Next
         End Sub
 
         ''' <summary>The mailbox and folder names of the mail's Outlook folder, from "\\Mailbox\Inbox\Sub".</summary>

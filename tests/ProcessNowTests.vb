@@ -7,7 +7,7 @@ Public Class ProcessNowTests
     Inherits PageTest
 
     Private Shared Function PdfText(ByVal file As String, Optional ByVal tool As String = "pdftotext") As String
-        Dim start As New ProcessStartInfo(tool, """" & file & """" & If(tool = "pdftotext", " -", "")) With {.RedirectStandardOutput = True, .UseShellExecute = False}
+        Dim start As New ProcessStartInfo(tool, If(tool = "pdfdetach", "-list ", "") & """" & file & """" & If(tool = "pdftotext", " -", "")) With {.RedirectStandardOutput = True, .UseShellExecute = False}
         Using poppler As Process = Process.Start(start)
             Dim text As String = poppler.StandardOutput.ReadToEnd()
             poppler.WaitForExit()
@@ -79,34 +79,38 @@ Public Class ProcessNowTests
         Assert.Empty(Answers.Unexpected)
     End Sub
 
+    ''' <summary>Runs Process Now from the page on the Inbox, with Failed as the exception folder.</summary>
+    Private Sub ProcessTheInboxFromThePage()
+        Setting("ExceptionMoveWanted") = "1"
+        Setting("ExceptionFolderName") = "Failed"
+        Setting("ExceptionFolderEntryId") = "Failed"
+        Setting("ExceptionFolderStoreId") = "Mailbox"
+        Setting("ProcessNowFolderCount") = "1"
+        Setting("ProcessNowFolderName0") = "Inbox"
+        Setting("ProcessNowFolderEntryId0") = "Inbox"
+        Setting("ProcessNowFolderStoreId0") = "Mailbox"
+        Dim host = OpenHost()
+        Answers.Dialog("frmProcessNow",
+                       Sub(f)
+                           Click(f, "cmdProcessNow")
+                           Click(f, "cmdOK")
+                       End Sub).
+            MessageBox("OK")
+        Click(host, "cmdProcessNow2")
+    End Sub
+
     <Fact>
     Public Sub AMailThatCannotBeSavedGetsTheExceptionCategoryAndMovesToTheExceptionFolder()
         WriteMail("Inbox", "1.eml", "Statement", "Anna Berg <anna@example.com>", "Your statement.")
         Dim notAFolder As String = Path.Combine(Root, "not-a-folder")
         File.WriteAllText(notAFolder, "")
         Setting("SavePath") = notAFolder & "/"
-        Setting("ExceptionMoveWanted") = "1"
-        Setting("ExceptionFolderName") = "Failed"
-        Setting("ExceptionFolderEntryId") = "Failed"
-        Setting("ExceptionFolderStoreId") = "Mailbox"
         Setting("ExceptionCategoryWanted") = "1"
         Setting("ExceptionCategory") = "No PDF"
         Setting("PrintStatusSuccess") = "Unsuccessfully"
         Setting("PrintFailureCategory") = "Not saved"
-        Setting("ProcessNowFolderCount") = "1"
-        Setting("ProcessNowFolderName0") = "Inbox"
-        Setting("ProcessNowFolderEntryId0") = "Inbox"
-        Setting("ProcessNowFolderStoreId0") = "Mailbox"
-        Dim host = OpenHost()
-
-        Answers.MessageBox("No").
-            Dialog("frmProcessNow",
-                   Sub(f)
-                       Click(f, "cmdProcessNow")
-                       Click(f, "cmdOK")
-                   End Sub).
-            MessageBox("OK")
-        Click(host, "cmdProcessNow2")
+        Answers.MessageBox("No")
+        ProcessTheInboxFromThePage()
 
         Dim moved As String = Path.Combine(Store, "Failed", "1.eml")
         Assert.False(File.Exists(Path.Combine(Store, "Inbox", "1.eml")))
@@ -215,6 +219,80 @@ Public Class ProcessNowTests
         Assert.Matches("PDF version: +1.5", info)
         Assert.True(File.Exists(Path.Combine(Store, "Deleted Items", "1.eml")))
         Assert.Equal(0, Inbox().Count)
+    End Sub
+
+    ''' <summary>A mail "Quarter" in the Inbox with a one-page PDF attachment and a text attachment.</summary>
+    Private Function WriteMailWithAttachments() As Outlook.MailItem
+        Using figures As New PdfSharpCore.Pdf.PdfDocument()
+            Using gfx = PdfSharpCore.Drawing.XGraphics.FromPdfPage(figures.AddPage())
+                gfx.DrawString("Q3 figures page", New PdfSharpCore.Drawing.XFont("DejaVu Sans", 12), PdfSharpCore.Drawing.XBrushes.Black, 50, 50)
+            End Using
+            figures.Save(Path.Combine(Store, "Inbox", "Q3 figures.pdf"))
+        End Using
+        File.WriteAllText(Path.Combine(Store, "Inbox", "notes.txt"), "Remember the milk.")
+        WriteMail("Inbox", "1.eml", "Quarter", "Anna Berg <anna@example.com>", "See the figures.", attachments:="Q3 figures.pdf; notes.txt")
+        Return Inbox()(1)
+    End Function
+
+    <Fact>
+    Public Sub AttachmentsGoIntoTheMailsPdfAndIntoPdfsOfTheirOwn()
+        Dim mail As Outlook.MailItem = WriteMailWithAttachments()
+        Dim attachmentsFolder As String = Path.Combine(Root, "attachments")
+        Setting("UserSelectedSaveFolder") = PdfFolder
+        Setting("AttachmentsSavePath") = attachmentsFolder & "\"
+        Setting("IncludeMailboxName") = "0"
+        Setting("AutomaticRename") = "0"
+        Dim manager As New CSaveManager()
+
+        Dim onePdf As String = manager.SaveEmailAsPDF(mail)
+        Assert.Equal(Path.Combine(PdfFolder, "Inbox", "Quarter.pdf"), onePdf)
+        Dim text As String = PdfText(onePdf)
+        Assert.True(text.IndexOf("See the figures.") < text.IndexOf("Q3 figures page") AndAlso text.IndexOf("Q3 figures page") < text.IndexOf("Remember the milk."), text)
+        Assert.Matches("Pages: +3", PdfText(onePdf, "pdfinfo"))
+
+        Setting("SaveAllAsOneWanted") = "0"
+        Setting("SaveAttachmentsWanted") = "1"
+        Setting("IncludeEmailWithAttachments") = "1"
+        Setting("IncludeEmailPosition") = "after"
+        Dim notesPdf As String = Path.Combine(attachmentsFolder, "Inbox", "notes.txt.pdf")
+        Assert.Equal(Path.Combine(attachmentsFolder, "Inbox", "Q3 figures.pdf.pdf"), manager.SaveEmailAsPDF(mail))
+        text = PdfText(notesPdf)
+        Assert.True(text.IndexOf("Remember the milk.") < text.IndexOf("See the figures."), text)
+
+        Setting("SaveEmailWanted") = "1"
+        Setting("IncludeEmailPosition") = "before"
+        Setting("AutomaticRename") = "1"
+        Setting("AutomaticRenameKeywords") = "<subject> - <attachment name>"
+        Dim emailPdf As String = manager.SaveEmailAsPDF(mail)
+        Assert.Equal(Path.Combine(PdfFolder, "Inbox", "Quarter - Q3 figures.pdf.pdf"), emailPdf)
+        Assert.DoesNotContain("Q3 figures page", PdfText(emailPdf))
+        text = PdfText(Path.Combine(attachmentsFolder, "Inbox", "Quarter - notes.txt.pdf"))
+        Assert.True(text.IndexOf("See the figures.") < text.IndexOf("Remember the milk."), text)
+    End Sub
+
+    <Fact>
+    Public Sub RawAndUnconvertibleAttachmentsAreEmbeddedOrTheMailGoesToTheExceptionFolder()
+        Dim mail As Outlook.MailItem = WriteMailWithAttachments()
+        File.WriteAllText(Path.Combine(Store, "Inbox", "report.docx"), "not a PDF")
+        WriteMail("Inbox", "2.eml", "Report", "Anna Berg <anna@example.com>", "The report.", attachments:="report.docx")
+        Setting("UserSelectedSaveFolder") = PdfFolder
+        Setting("AutomaticRename") = "0"
+        Dim manager As New CSaveManager()
+
+        Setting("RawAttachmentsAlwaysWanted") = "True"
+        Dim pdf As String = manager.SaveEmailAsPDF(mail)
+        Assert.DoesNotContain("Remember the milk.", PdfText(pdf))
+        Assert.Matches("1: Q3 figures.pdf\s+2: notes.txt", PdfText(pdf, "pdfdetach"))
+        Setting("RawAttachmentsAlwaysWanted") = "False"
+        Assert.Contains("report.docx", PdfText(manager.SaveEmailAsPDF(Inbox()(2)), "pdfdetach"))
+
+        Setting("IncludeFailedAttachments") = "0"
+        ProcessTheInboxFromThePage()
+
+        Assert.True(File.Exists(Path.Combine(Store, "Failed", "2.eml")))
+        Assert.True(File.Exists(Path.Combine(Store, "Failed", "report.docx")))
+        Assert.Equal({"1.eml", "Q3 figures.pdf", "notes.txt"}, Directory.GetFiles(Path.Combine(Store, "Inbox")).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
+        Assert.Empty(Answers.Unexpected)
     End Sub
 
 End Class

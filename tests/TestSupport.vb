@@ -49,10 +49,11 @@ Public MustInherit Class PageTest
         End Get
     End Property
 
-    Protected Function WriteMail(ByVal folder As String, ByVal fileName As String, ByVal subject As String, ByVal from As String, ByVal body As String, Optional ByVal received As String = "2026-12-01 09:30") As String
+    Protected Function WriteMail(ByVal folder As String, ByVal fileName As String, ByVal subject As String, ByVal from As String, ByVal body As String, Optional ByVal received As String = "2026-12-01 09:30", Optional ByVal attachments As String = "") As String
         Dim file As String = Path.Combine(Store, folder, fileName)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
-        IO.File.WriteAllText(file, "Subject: " & subject & vbLf & "From: " & from & vbLf & "To: me@example.com" & vbLf & "Date: " & received & vbLf & vbLf & body & vbLf)
+        IO.File.WriteAllText(file, "Subject: " & subject & vbLf & "From: " & from & vbLf & "To: me@example.com" & vbLf & "Date: " & received & vbLf &
+                             If(attachments = "", "", "Attachments: " & attachments & vbLf) & vbLf & body & vbLf)
         Return file
     End Function
 
