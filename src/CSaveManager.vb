@@ -64,10 +64,11 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
             Dim documents As New List(Of (Attachment As String, Document As PdfDocument))
             Try
                 Dim attachments As List(Of (Name As String, Bytes As Byte())) = ReadAttachments(mail)
-                If Wanted("SaveAllAsOneWanted", "1") OrElse Wanted("SaveEmailWanted", "0") Then
+                Dim allInOne As Boolean = Wanted("SaveAllAsOneWanted", "1")
+                If allInOne OrElse Wanted("SaveEmailWanted", "0") Then
                     documents.Add((Nothing, NewDocument()))
                     AddEmail(documents(0).Document, mail)
-                    If Wanted("SaveAllAsOneWanted", "1") Then attachments.ForEach(Sub(a) AddAttachment(documents(0).Document, a.Name, a.Bytes))
+                    If allInOne Then attachments.ForEach(Sub(a) AddAttachment(documents(0).Document, a.Name, a.Bytes))
                 End If
                 If Wanted("SaveAttachmentsWanted", "0") Then
                     Dim withEmail As Boolean = Wanted("IncludeEmailWithAttachments", "0")
@@ -84,10 +85,8 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
 
                 For Each target In documents
                     Dim pdfFile As String = If(target.Attachment Is Nothing,
-                        TargetFile(mail, GetSetting(YSUtil_GetAppTitle(), Section, "UserSelectedSaveFolder", YSUtil_GetUserDefaultFolder(False) & "Saved PDFs"),
-                                   mail.Subject, If(attachments.Count = 0, "", attachments(0).Name)),
-                        TargetFile(mail, GetSetting(YSUtil_GetAppTitle(), Section, "AttachmentsSavePath", YSUtil_GetUserDefaultFolder(False) & "Saved PDFs"),
-                                   target.Attachment, target.Attachment))
+                        TargetFile(mail, "UserSelectedSaveFolder", mail.Subject, If(attachments.Count = 0, "", attachments(0).Name)),
+                        TargetFile(mail, "AttachmentsSavePath", target.Attachment, target.Attachment))
                     If fileName = "" Then fileName = pdfFile
                     RaiseEvent Progress(pdfFile)
                     NumberPages(target.Document)
@@ -138,12 +137,13 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
         End Sub
 
         ''' <summary>
-        ''' The folder (UserSelectedSaveFolder or AttachmentsSavePath), then (ImitateOutlookFolders) the
+        ''' The folder that the setting names (UserSelectedSaveFolder or AttachmentsSavePath), then (ImitateOutlookFolders) the
         ''' mail's Outlook folders, the mailbox first only with IncludeMailboxName; the name from the
         ''' rename template (with the attachment name) or the plain name, and with OverwriteWanted 0
         ''' the next free name.
         ''' </summary>
-        Private Function TargetFile(ByVal mail As Outlook.MailItem, ByVal folder As String, ByVal plainName As String, ByVal attachmentName As String) As String
+        Private Function TargetFile(ByVal mail As Outlook.MailItem, ByVal folderSetting As String, ByVal plainName As String, ByVal attachmentName As String) As String
+            Dim folder As String = GetSetting(YSUtil_GetAppTitle(), Section, folderSetting, YSUtil_GetUserDefaultFolder(False) & "Saved PDFs")
             folder = folder.Replace("\"c, Path.DirectorySeparatorChar)
             If Wanted("ImitateOutlookFolders", "1") Then
                 Dim folderNames As String() = OutlookFolders(mail)

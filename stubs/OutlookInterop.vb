@@ -245,6 +245,7 @@ Namespace Microsoft.Office.Interop.Outlook
     Public Class MailItem
         Private m_file As String
         Private m_folder As MAPIFolder
+        Private m_attachmentNames As New List(Of String)
 
         Public Property Subject As String = ""
         Public Property Body As String = ""
@@ -254,7 +255,6 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Property ReceivedTime As Date
         Public Property Categories As String = ""
         Public Property UnRead As Boolean = True
-        Private m_attachmentNames As New List(Of String)
 
         Friend Sub New(ByVal file As String, ByVal folder As MAPIFolder)
             m_file = file
