@@ -323,16 +323,18 @@ LocalError:
 					strFolderStoreId = objFolder.Value.StoreId
 					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderStoreId" & iPstCount, strFolderStoreId)
 
-					' This can be Nothing if both lookups fail. The FolderPath read below then
-					' raises an error, which jumps to LocalError and ends the loop partway.
+					' This is Nothing if both lookups fail; the full path is then stored empty.
 					Dim olkFolder As Outlook.MAPIFolder = GetOutlookFolder(strFolderEntryId, strFolderStoreId)
 
-					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderFullPath" & iPstCount, olkFolder.FolderPath)
+					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderFullPath" & iPstCount, If(olkFolder Is Nothing, "", olkFolder.FolderPath))
 					'UPGRADE_NOTE: Object olkFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 					olkFolder = Nothing
 
 					lstFolderName.AddItem(strFolderName)
 					WriteToLog("ChooseFolder", "Storing folder: " & strFolderName)
+				ElseIf GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iPstCount, "Not Found") <> "Not Found" Then
+					' A skipped index holds no name, so a folder stored there by an earlier pick is not read back.
+					DeleteSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iPstCount)
 				End If
 
 				iPstCount = iPstCount + 1
@@ -424,16 +426,19 @@ LocalError:
 					strFolderStoreId = objFolder.Value.StoreId
 					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderStoreId" & iFolderCount, strFolderStoreId)
 
-					' This handler has no error trap, so a failed lookup or registry write here
-					' raises out of the click event.
+					' This handler has no error trap, so a failed registry write here raises out of
+					' the click event. A failed lookup stores an empty full path.
 					Dim olkFolder As Outlook.MAPIFolder = GetOutlookFolder(strFolderEntryId, strFolderStoreId)
 
-					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderFullPath" & iFolderCount, olkFolder.FolderPath)
+					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderFullPath" & iFolderCount, If(olkFolder Is Nothing, "", olkFolder.FolderPath))
 					'UPGRADE_NOTE: Object olkFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 					olkFolder = Nothing
 
 					lstFolderName.AddItem(strFolderName)
 					WriteToLog("ChooseFolder", "Storing folder: " & strFolderName)
+				ElseIf GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iFolderCount, "Not Found") <> "Not Found" Then
+					' A skipped index holds no name, so a folder stored there by an earlier pick is not read back.
+					DeleteSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iFolderCount)
 				End If
 
 				iFolderCount = iFolderCount + 1

@@ -111,6 +111,8 @@ Public Class SettingsPageTests
         Directory.CreateDirectory(Path.Combine(Store, "Inbox", "Projects"))
         Dim host = OpenHost()
 
+        Answers.Dialog("FolderPickerForm", Sub(f) PickFolders(f, "Inbox", "Inbox\Projects", "Sent Items"))
+        Click(host, "cmdMultiFolders")
         Answers.Dialog("FolderPickerForm", Sub(f) PickFolders(f, "Inbox", "Inbox\Projects", "Outbox"))
         Click(host, "cmdMultiFolders")
 
@@ -127,7 +129,11 @@ Public Class SettingsPageTests
         Assert.Equal({"Sent Items"}, Items(Find(Of C1List)(host, "lstFolderName")))
 
         host.Close()
-        Assert.Equal({"Sent Items"}, Items(Find(Of C1List)(OpenHost(), "lstFolderName")))
+        Dim again = OpenHost()
+        Assert.Equal({"Sent Items"}, Items(Find(Of C1List)(again, "lstFolderName")))
+        Answers.Dialog("FolderPickerForm", Sub(f) PickFolders(f, "Drafts"))
+        Click(again, "cmdSingleFolder")
+        Assert.Equal({"1", ""}, {Setting("FolderCount"), Setting("FolderName0")})
         Assert.Empty(Answers.Unexpected)
     End Sub
 
