@@ -277,9 +277,9 @@ HandleError:
 
         oEngine = m_host.Engine
 
-        ' The old keystroke is stored, and the module told to refresh, only when the enabled state
-        ' changes. A new keystroke alone is just saved.
-        If lOldEnabledState <> chkEnableHotkey.CheckState Then
+        ' The old keystroke is stored, and the module told to refresh, when the enabled state
+        ' changes or when an enabled hotkey gets a new keystroke.
+        If lOldEnabledState <> chkEnableHotkey.CheckState Or (chkEnableHotkey.CheckState = CheckState.Checked And strOldHotkey <> strNewHotkey) Then
             SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "OldHotkeyKeystroke", strOldHotkey)
             oEngine.YSSendMessageToModule("SaveAsPDF", "RefreshHotkey")
         End If

@@ -91,6 +91,16 @@ Public Class SettingsPageTests
         Assert.Contains("SaveAsPDF: RefreshHotkey", EngineMessages)
         Assert.False(host.Page.Dirty)
         Assert.False(Find(Of Button)(host, "cmdApply").Enabled)
+        Answers.Dialog("Choose Hotkey",
+                       Sub(f)
+                           DialogAnswers.AllControls(f).OfType(Of TextBox)().Single().Text = "Ctrl+F7"
+                           DialogAnswers.Press(f, "OK")
+                       End Sub)
+        ' The hotkey controls are hidden on the page, so its button is clicked from code.
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of Button)(host, "cmdChooseHotkeys"), {EventArgs.Empty})
+        Click(host, "cmdApply")
+        Assert.Equal(2, EngineMessages.Count(Function(m) m = "SaveAsPDF: RefreshHotkey"))
+        Assert.Equal({"F3", "Ctrl+F7"}, {Setting("OldHotkeyKeystroke"), Setting("HotkeyKeystroke")})
 
         host.Close()
         Dim again = OpenHost()
