@@ -147,6 +147,7 @@ Partial Public Class UC1
 
         lastLineNumber = 21
         'get list of post save options
+        cboPrintEmailStatus.ClearItems()
         cboPrintEmailStatus.AddItem("Successfully")
         cboPrintEmailStatus.AddItem("Unsuccessfully")
 
@@ -284,7 +285,7 @@ Error_Handler:
             m_lastHotHelp = ""
         ElseIf theMessage = "ModuleConfiguredCorrectly" Then
             Dim savePath As String = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "SavePath", "")
-            If Trim(savePath) = "" Then
+            If Trim(savePath) <> "" Then
                 theResponse = "yes"
             End If
         End If

@@ -343,9 +343,9 @@ Public Class SettingsPageTests
         MovePointerOver(host, "chkImitate")
         Assert.StartsWith("Save the PDF files in folders", HotHelp(host))
 
-        Assert.Equal("ok", host.Page.SendPropMessage("ModuleConfiguredCorrectly", ""))
-        DeleteSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "SavePath")
         Assert.Equal("yes", host.Page.SendPropMessage("ModuleConfiguredCorrectly", ""))
+        DeleteSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "SavePath")
+        Assert.Equal("ok", host.Page.SendPropMessage("ModuleConfiguredCorrectly", ""))
 
         Dim tabs = Find(Of C1DockingTab)(host, "vsIndexTab1")
         host.Page.Enabled = False
