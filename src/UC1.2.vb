@@ -137,6 +137,7 @@ LocalError:
 
 		frmRenameOptionsInstance.LangStrings = m_langStrings
 		frmRenameOptionsInstance.ShowDialog()
+		frmRenameOptionsInstance.Dispose()
 	End Sub
 
 	Private Sub optFilteringRuleSaveAll_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optFilteringRuleSaveAll.CheckedChanged

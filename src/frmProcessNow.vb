@@ -163,7 +163,7 @@ Err_Renamed:
         WriteToLog("ProcessNow", "Save All: " & saveAllSetting)
         WriteToLog("ProcessNow", "Post Pocessing (read, unread, delete): " & postProcess)
         WriteToLog("ProcessNow", "Mimic Outlook Folders: " & mimicFolders)
-        WriteToLog("ProcessNow", "Root Save Path: " & root_path)
+        WriteToLog("ProcessNow", "Root Save Path: " & path)
         WriteToLog("ProcessNow", "Read write change (none, ro, rw): " & readWriteChange)
         WriteToLog("ProcessNow", "Automatic Rename: " & automaticRename)
 
@@ -289,10 +289,9 @@ Err_Renamed:
                                                 olMail.Categories = exceptionCategory
                                                 changeMade = True
                                             Else
-                                                ' Contains is a substring test. If "Failed" is
-                                                ' already present, a wanted category of "Fail"
-                                                ' counts as present and is not added.
-                                                If currentCategories.Contains(exceptionCategory) Then
+                                                ' Each category of the list is compared whole, so
+                                                ' "Failed" present does not count as "Fail".
+                                                If Split(currentCategories, ";").Select(Function(c) Trim(c)).Contains(exceptionCategory) Then
                                                     'don't set it twice
                                                 Else
                                                     ' Categories are kept as one string joined with ";
