@@ -129,7 +129,6 @@ Err_Renamed:
         Dim olMail As Microsoft.Office.Interop.Outlook.MailItem
         Dim i As Integer
         Dim just_finished As Boolean
-        Dim root_path As String = ""
         ' This records the last step reached. The error handler shows it in the message.
         Dim selfline As Integer = 2
         Dim folderNumber As Integer
@@ -213,7 +212,6 @@ Err_Renamed:
                 ' Only folders whose default item type is mail or post are processed. Other
                 ' folders are skipped but still advance folderNumber.
                 If olfolder.DefaultItemType = OlItemType.olMailItem Or olfolder.DefaultItemType = OlItemType.olPostItem Then
-                    root_path = path
                     selfline = 34
                     olItems = olfolder.Items
                     selfline = 35
