@@ -164,7 +164,7 @@ LocalError:
 		SetDirty()
 	End Sub
 
-	Private Sub optPostProcessMarkASRead_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optPostProcessMarkAsRead.CheckedChanged
+	Private Sub optPostProcessMarkAsRead_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optPostProcessMarkAsRead.CheckedChanged
 		SetDirty()
 	End Sub
 
@@ -250,7 +250,7 @@ LocalError:
 	End Sub
 
 	Private Sub cmdSingleFolder_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSingleFolder.Click
-		Dim iPstCount As Integer
+		Dim iFolderCount As Integer
 
 		On Error GoTo LocalError
 
@@ -303,7 +303,7 @@ LocalError:
 			'UPGRADE_NOTE: Object olkNameSpace may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 			olkNameSpace = Nothing
 
-			iPstCount = 0
+			iFolderCount = 0
 			' The registry index follows the folder's position in the full picked list, not the
 			' count of stored folders, so skipped folders leave gaps. Example: picking Inbox,
 			' Drafts and Sent writes index 0 and 2, and FolderCount (written above from the full
@@ -318,27 +318,27 @@ LocalError:
 
 					strFolderName = objFolder.Value.Name
 
-					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iPstCount, strFolderName)
-					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderEntryId" & iPstCount, strFolderEntryId)
+					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iFolderCount, strFolderName)
+					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderEntryId" & iFolderCount, strFolderEntryId)
 
 					strFolderStoreId = objFolder.Value.StoreId
-					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderStoreId" & iPstCount, strFolderStoreId)
+					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderStoreId" & iFolderCount, strFolderStoreId)
 
 					' This is Nothing if both lookups fail; the full path is then stored empty.
 					Dim olkFolder As Outlook.MAPIFolder = GetOutlookFolder(strFolderEntryId, strFolderStoreId)
 
-					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderFullPath" & iPstCount, If(olkFolder Is Nothing, "", olkFolder.FolderPath))
+					SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderFullPath" & iFolderCount, If(olkFolder Is Nothing, "", olkFolder.FolderPath))
 					'UPGRADE_NOTE: Object olkFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
 					olkFolder = Nothing
 
 					lstFolderName.AddItem(strFolderName)
 					WriteToLog("ChooseFolder", "Storing folder: " & strFolderName)
-				ElseIf GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iPstCount, "Not Found") <> "Not Found" Then
+				ElseIf GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iFolderCount, "Not Found") <> "Not Found" Then
 					' A skipped index holds no name, so a folder stored there by an earlier pick is not read back.
-					DeleteSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iPstCount)
+					DeleteSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "FolderName" & iFolderCount)
 				End If
 
-				iPstCount = iPstCount + 1
+				iFolderCount = iFolderCount + 1
 			Next
 
 			' UPGRADE_NOTE: Object objFolder may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'

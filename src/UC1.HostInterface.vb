@@ -63,16 +63,16 @@ Partial Public Class UC1
 
     Private Sub cmdBrowseForDOSCommand_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBrowseForDOSCommand.Click
         Dim hWnd As Integer
-        Dim strTemp As String
+        Dim strDestinationPath As String
 
         hWnd = GetActiveWindow()
 
         ' Setting txtDOSDestinationPath.Text raises its TextChanged handler, which marks the page
         ' dirty; an empty result from the folder dialog changes nothing.
-        strTemp = YSUtil_ChooseFolder_Display(hWnd, YSUtil_GetHelpForControl(m_langStrings, CStr(286)), True, "")
+        strDestinationPath = YSUtil_ChooseFolder_Display(hWnd, YSUtil_GetHelpForControl(m_langStrings, CStr(286)), True, "")
 
-        If strTemp <> "" Then
-            txtDOSDestinationPath.Text = strTemp
+        If strDestinationPath <> "" Then
+            txtDOSDestinationPath.Text = strDestinationPath
         End If
     End Sub
 

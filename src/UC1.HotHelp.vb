@@ -137,17 +137,10 @@ ErrHandler:
     Private Sub chkSaveByFrom_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveByFrom.MouseMove
         Me.HandleMouseMove(chkSaveByFrom.Name)
     End Sub
-    ''' <summary>
-    ''' The Handles clause decides which control this serves, not the method name: this handler
-    ''' serves txtSaveByBody.
-    ''' </summary>
-    Private Sub txtSaveByName_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveByBody.MouseMove
+    Private Sub txtSaveByBody_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txtSaveByBody.MouseMove
         Me.HandleMouseMove(txtSaveByBody.Name)
     End Sub
-    ''' <summary>
-    ''' Here too the Handles clause decides: this handler serves chkSaveByBody.
-    ''' </summary>
-    Private Sub chkSaveByName_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveByBody.MouseMove
+    Private Sub chkSaveByBody_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveByBody.MouseMove
         Me.HandleMouseMove(chkSaveByBody.Name)
     End Sub
     Private Sub chkSaveBySubject_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkSaveBySubject.MouseMove

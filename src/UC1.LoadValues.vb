@@ -44,7 +44,7 @@ Partial Public Class UC1
         Dim theFolderEntryId As String
         Dim theFolderStoreId As String
         Dim theFolderFullPath As String
-        Dim theOutlook As CFolder
+        Dim theFolder As CFolder
         Dim anotherFolderName As String
         Dim anotherFolderPath As String
         Dim anotherFolderEntryId As String
@@ -69,34 +69,34 @@ Partial Public Class UC1
                     lstFolderName.AddItem(theFolderName)
 
                     'reset folder set
-                    theOutlook = New CFolder
+                    theFolder = New CFolder
 
-                    theOutlook.Name = theFolderName
-                    theOutlook.EntryId = theFolderEntryId
-                    theOutlook.StoreId = theFolderStoreId
+                    theFolder.Name = theFolderName
+                    theFolder.EntryId = theFolderEntryId
+                    theFolder.StoreId = theFolderStoreId
                     ' The folder check runs only when m_CheckFolderList is set. It needs a stored
                     ' full path and an m_host that exposes OutlookApplication. CheckAndFixFolder
-                    ' may change theOutlook's ids; when it reports a change, the new ids are
+                    ' may change theFolder's ids; when it reports a change, the new ids are
                     ' written back under the same index.
                     If m_CheckFolderList Then
                         If theFolderFullPath <> "Not Found" Then
                             needSaveFolder = False
                             theSaveManager = New SaveAsPDF.SaveAsPDFShared.CSaveManager
                             theOutlookApplication = CType(m_host.OutlookApplication, Microsoft.Office.Interop.Outlook.Application)
-                            theSaveManager.CheckAndFixFolder(theOutlook, needSaveFolder, theFolderFullPath, theOutlookApplication)
+                            theSaveManager.CheckAndFixFolder(theFolder, needSaveFolder, theFolderFullPath, theOutlookApplication)
                             If needSaveFolder Then
-                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderEntryId" & CStr(FolderIndex), theOutlook.EntryId)
-                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderStoreId" & CStr(FolderIndex), theOutlook.StoreId)
+                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderEntryId" & CStr(FolderIndex), theFolder.EntryId)
+                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderStoreId" & CStr(FolderIndex), theFolder.StoreId)
                             End If
                         End If
                     End If
                     ' The key is EntryId & ":" & StoreId, taken after any fix above, so it matches
                     ' the folder as it exists now. Dictionary.Add throws on a duplicate key, which
                     ' jumps to Error_Handler and leaves every later setting unloaded.
-                    m_synchronizeFolderList.Add(theOutlook.EntryId & ":" & theOutlook.StoreId, theOutlook)
+                    m_synchronizeFolderList.Add(theFolder.EntryId & ":" & theFolder.StoreId, theFolder)
                     ' This drops the local reference only. The dictionary keeps the object, and
                     ' the next folder gets a new CFolder.
-                    theOutlook = Nothing
+                    theFolder = Nothing
                 End If
             End If
         Next FolderIndex

@@ -43,20 +43,20 @@ Friend Class frmProcessNow
         End Set
     End Property
     Private Sub cmdSingleFolder_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSingleFolder.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo HandleError
         ' False asks for one folder, and True (in the multi handler) for several. The list box is
         ' rebuilt only when the picker returns True.
         If (New ElnetoShared.CExtendedMAPIProperties).PickOutlookFolders(m_olApp, False, m_synchronizeFolderList, YSUtil_GetHelpForControl(m_langStrings, 184), "") Then LoadIt()
         Exit Sub
-Err_Renamed:
+HandleError:
         YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "SaveAsPDF.ProcessNow.ChooseSingleFolder")
         Err.Clear()
     End Sub
     Private Sub cmdMultiFolders_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMultiFolder.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo HandleError
         If (New ElnetoShared.CExtendedMAPIProperties).PickOutlookFolders(m_olApp, True, m_synchronizeFolderList, YSUtil_GetHelpForControl(m_langStrings, 184), "") Then LoadIt()
         Exit Sub
-Err_Renamed:
+HandleError:
         YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "SaveAsPDF.ProcessNow.ChooseMultiFolder")
         Err.Clear()
     End Sub
@@ -113,7 +113,7 @@ Err_Renamed:
         Me.Close()
     End Sub
     Private Sub cmdProcessNow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProcessNow.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo HandleError
 
         ' Every way out of this routine sends Status:Ready again: the no-folder exit, the normal
         ' end and the error handler.
@@ -130,12 +130,12 @@ Err_Renamed:
         Dim i As Integer
         Dim just_finished As Boolean
         ' This records the last step reached. The error handler shows it in the message.
-        Dim selfline As Integer = 2
+        Dim lastLineNumber As Integer = 2
         Dim folderNumber As Integer
         Dim readWriteChange As Integer
 
         If m_olApp Is Nothing Then
-            selfline = 3
+            lastLineNumber = 3
             m_olApp = New Microsoft.Office.Interop.Outlook.Application()
         End If
         Dim oNS As Microsoft.Office.Interop.Outlook.NameSpace = m_olApp.GetNamespace("MAPI")
@@ -145,18 +145,18 @@ Err_Renamed:
         ' This is held at 0 while processing and reread from PromptToSave on every exit path.
         m_promptToSave = 0
 
-        selfline = 6
+        lastLineNumber = 6
         ' GetSetting returns a string, and it is converted to Integer here. Any nonzero value
         ' later tests as True.
         Dim saveAllSetting As Integer = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "SaveAll", "1")
-        selfline = 8
+        lastLineNumber = 8
         Dim postProcess As Integer = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "PostProcess", 1)
-        selfline = 10
+        lastLineNumber = 10
         Dim mimicFolders As Integer = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "ImitateOutlookFolders", "0")
-        selfline = 12
+        lastLineNumber = 12
         Dim path As String = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "SavePath", (YSUtil_GetUserDefaultFolder(False) & "Saved PDFs\"))
         SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "UserSelectedSaveFolder", path)
-        selfline = 20
+        lastLineNumber = 20
         Dim automaticRename As Integer = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "AutomaticRename", "1")
 
         WriteToLog("ProcessNow", "Save All: " & saveAllSetting)
@@ -175,7 +175,7 @@ Err_Renamed:
         cmdOK.Enabled = False
 
         Dim folderCount As Integer = m_synchronizeFolderList.Count
-        selfline = 24
+        lastLineNumber = 24
         If folderCount = 0 Then
             MsgBox(YSUtil_GetHelpForControl(m_langStrings, 185), 0, "Save As PDF")
             WriteToLog("ProcessNow", "No Outlook folders chosen")
@@ -186,17 +186,17 @@ Err_Renamed:
             cmdOK.Enabled = True
             Exit Sub
         End If
-        selfline = 26
+        lastLineNumber = 26
         oNS = m_olApp.GetNamespace("MAPI")
         For Each folderItem As KeyValuePair(Of String, ElnetoShared.CFolder) In m_synchronizeFolderList
             folderName = folderItem.Value.Name
             entryId = folderItem.Value.EntryId
             storeId = folderItem.Value.StoreId
-            selfline = 28
+            lastLineNumber = 28
             ' GetFolderFromID raises an error when the id is not found, so the lookup runs under
             ' Resume Next. It first tries the entry id alone, then retries with the store id if
             ' one was saved. After the lookup, the error is cleared and the handler is restored so
-            ' that later failures jump to Err_Renamed.
+            ' that later failures jump to HandleError.
             On Error Resume Next
             olfolder = oNS.GetFolderFromID(entryId)
             If olfolder Is Nothing Then
@@ -206,17 +206,17 @@ Err_Renamed:
                 End If
             End If
             Err.Clear()
-            On Error GoTo Err_Renamed
-            selfline = 30
+            On Error GoTo HandleError
+            lastLineNumber = 30
             If Not olfolder Is Nothing Then
                 ' Only folders whose default item type is mail or post are processed. Other
                 ' folders are skipped but still advance folderNumber.
                 If olfolder.DefaultItemType = OlItemType.olMailItem Or olfolder.DefaultItemType = OlItemType.olPostItem Then
-                    selfline = 34
+                    lastLineNumber = 34
                     olItems = olfolder.Items
-                    selfline = 35
+                    lastLineNumber = 35
                     ProgressBar1.Minimum = 1
-                    selfline = 36
+                    lastLineNumber = 36
                     ' Minimum is 1 and Value starts at 1. With zero or one item, Maximum stays at
                     ' 2 so the range 1..2 still holds every Value the loop can set.
                     If olItems.Count > 1 Then
@@ -234,7 +234,7 @@ Err_Renamed:
                     If olfolder.Name = "Sent Items" Then just_finished = True
 
                     WriteToLog("ProcessNow", "Folder " & (folderNumber + 1) & " of " & folderCount & ": " & olfolder.Name)
-                    selfline = 38
+                    lastLineNumber = 38
                     itemCount = olItems.Count
                     WriteToLog("ProcessNow", "Preparing to roll through " & itemCount & " items")
 
@@ -245,9 +245,9 @@ Err_Renamed:
                     ' 1..250.
                     For x = itemCount To 1 Step -1
                         olItem = olItems.Item(x)
-                        selfline = 39
+                        lastLineNumber = 39
                         ProgressBar1.Value = i
-                        selfline = 40
+                        lastLineNumber = 40
                         WriteToLog("ProcessNow", "Item " & x & " of " & itemCount & ": " & olItem.Subject)
                         ' Items whose type name is not MailItem, such as meeting requests, are
                         ' only released and skipped.
@@ -261,13 +261,13 @@ Err_Renamed:
                             If saveAllSetting Then
                                 incomingApplied = True
                             Else
-                                selfline = 42
+                                lastLineNumber = 42
                                 incomingApplied = m_saveManager.FilterCheck(olMail)
                             End If
 
                             If incomingApplied Then
                                 ' Incoming
-                                selfline = 44
+                                lastLineNumber = 44
                                 Dim saveAsPDFFilename As String
                                 saveAsPDFFilename = m_saveManager.SaveEmailAsPDF(olMail)
                                 ' An empty file name means the save failed. The message gets the
@@ -275,7 +275,7 @@ Err_Renamed:
                                 ' with whatever GetExceptionFolder returned, which is Nothing when
                                 ' no move is configured.
                                 If saveAsPDFFilename = "" Then
-                                    selfline = 46
+                                    lastLineNumber = 46
                                     Dim exceptionCategoryWanted As Integer
                                     exceptionCategoryWanted = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "ExceptionCategoryWanted", "0")
                                     If exceptionCategoryWanted Then
@@ -299,13 +299,13 @@ Err_Renamed:
                                                 End If
                                             End If
                                             If changeMade Then
-                                                selfline = 48
+                                                lastLineNumber = 48
                                                 olMail.Save()
                                             End If
                                         End If
                                     End If
 
-                                    selfline = 50
+                                    lastLineNumber = 50
                                     Dim exceptionFolder As Microsoft.Office.Interop.Outlook.Folder
                                     exceptionFolder = GetExceptionFolder()
 
@@ -322,7 +322,7 @@ Err_Renamed:
 
                                     Dim executeWanted As Integer = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "ExecuteWanted", "0")
                                     If executeWanted Then
-                                        selfline = 52
+                                        lastLineNumber = 52
                                         ExecuteProgram(saveAsPDFFilename)
                                     End If
                                 End If
@@ -336,13 +336,13 @@ Err_Renamed:
                             olMail = Nothing
                         End If
 
-                        selfline = 56
+                        lastLineNumber = 56
                         YSUtil_DestroyComObject(olItem)
                         olItem = Nothing
 
 
                         ' Allow other stuff to work now and then.
-                        selfline = 62
+                        lastLineNumber = 62
                         ' This lets the Cancel click run between items. Cancel only clears
                         ' m_keepGoing, so the run stops after the current message is finished, not
                         ' in the middle of it.
@@ -352,16 +352,16 @@ Err_Renamed:
                             WriteToLog("ProcessNow", "KeepGoing: " & m_keepGoing)
                             Exit For
                         End If
-                        selfline = 64
+                        lastLineNumber = 64
                         i = i + 1 ' update our progress bar
                     Next
-                    selfline = 68
+                    lastLineNumber = 68
                     WriteToLog("ProcessNow", "Completed rolling through " & olItems.Count & " items")
                     olItems = Nothing
                 End If
                 olfolder = Nothing
             End If
-            selfline = 42
+            lastLineNumber = 42
             ' The inner loop only exits its own folder on cancel, so the flag is checked again
             ' here to stop the outer loop.
             If Not m_keepGoing Then
@@ -391,7 +391,7 @@ Err_Renamed:
 
 ' The UI is restored and Ready is sent before the message box, so the form is usable again even
 ' while the error is shown.
-Err_Renamed:
+HandleError:
         m_engine.YSSendMessageToModule("EngineQueue", "SaveAsPDF; Status:Ready")
 
         m_promptToSave = GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PromptToSave", "1")
@@ -401,7 +401,7 @@ Err_Renamed:
         cmdOK.Enabled = True
         m_saveManager = Nothing
 
-        YSUtil_MsgBox("Error occurred.  LastLineNumber: " & selfline & ";  Reason: " & Err.Description, 0, "ProcessNow")
+        YSUtil_MsgBox("Error occurred.  LastLineNumber: " & lastLineNumber & ";  Reason: " & Err.Description, 0, "ProcessNow")
     End Sub
 
     ''' <summary>
@@ -409,7 +409,7 @@ Err_Renamed:
     ''' lookup raises an error (after a message).
     ''' </summary>
     Private Function GetExceptionFolder() As Microsoft.Office.Interop.Outlook.Folder
-        On Error GoTo Err_Renamed
+        On Error GoTo HandleError
 
         Dim ExceptionFolder As Microsoft.Office.Interop.Outlook.Folder = Nothing
 
@@ -428,7 +428,7 @@ Err_Renamed:
         End If
 
         Exit Function
-Err_Renamed:
+HandleError:
         YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, , "SaveAsPDF.GetExceptionFolder")
     End Function
     ''' <summary>

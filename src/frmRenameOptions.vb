@@ -20,15 +20,15 @@ Friend Class frmRenameOptions
         ' The saved pattern is the date and time choices joined by one space, e.g. "MM/dd/yyyy"
         ' and "h:mm tt" give "MM/dd/yyyy h:mm tt". The parts are also stored separately so Load
         ' can refill each combo box.
-        Dim bobo As String = cboDateFormat.Text & " " & cboTimeFormat.Text
-        SaveAsPDFShared.GlobalShared.WriteToLog("SaveEmail", "dateformat " & bobo)
+        Dim dateTimeFormat As String = cboDateFormat.Text & " " & cboTimeFormat.Text
+        SaveAsPDFShared.GlobalShared.WriteToLog("SaveEmail", "dateformat " & dateTimeFormat)
 
         SaveSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", m_prefDateFormat, cboDateFormat.Text)
         SaveSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", m_prefTimeFormat, cboTimeFormat.Text)
         ' CheckState is stored as its number (Unchecked 0, Checked 1, Indeterminate 2); Load
         ' treats every value other than 0 as checked.
         SaveSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", "OverwriteWanted", CStr(chkOverwriteWanted.CheckState))
-        SaveSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", "AutomaticRenameDateTimeFormat", bobo)
+        SaveSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", "AutomaticRenameDateTimeFormat", dateTimeFormat)
         SaveSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", "AutomaticRenameKeywords", txtTemplateFileName.Text)
         Me.Close()
 
@@ -105,8 +105,8 @@ Friend Class frmRenameOptions
         txtTemplateFileName.Text = GetSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", "AutomaticRenameKeywords", "<subject> - <received date>")
         ' CInt fails on a stored value that isn't numeric. The default "1" keeps overwriting on
         ' until the user saves otherwise.
-        Dim tempval As Integer = CInt(GetSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", "OverwriteWanted", "1"))
-        If tempval = 0 Then
+        Dim overwriteWanted As Integer = CInt(GetSetting(CYSUtil.YSUtil_GetAppTitle, "SaveAsPDF", "OverwriteWanted", "1"))
+        If overwriteWanted = 0 Then
             chkOverwriteWanted.CheckState = CheckState.Unchecked
         Else
             chkOverwriteWanted.Checked = True
