@@ -28,8 +28,8 @@ Partial Public Class UC1
         OpenFileDialog1.InitialDirectory = My.Application.Info.DirectoryPath
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.DefaultExt = ""
-        OpenFileDialog1.Title = YSUtil_GetHelpForControl(m_langStrings, CStr(194))
-        OpenFileDialog1.Filter = YSUtil_GetHelpForControl(m_langStrings, CStr(195))
+        OpenFileDialog1.Title = YSUtil_GetHelpForControl(m_langStrings, 194)
+        OpenFileDialog1.Filter = YSUtil_GetHelpForControl(m_langStrings, 195)
         OpenFileDialog1.CheckFileExists = True
         btnReturned = OpenFileDialog1.ShowDialog()
 
@@ -69,7 +69,7 @@ Partial Public Class UC1
 
         ' Setting txtDOSDestinationPath.Text raises its TextChanged handler, which marks the page
         ' dirty; an empty result from the folder dialog changes nothing.
-        strDestinationPath = YSUtil_ChooseFolder_Display(hWnd, YSUtil_GetHelpForControl(m_langStrings, CStr(286)), True, "")
+        strDestinationPath = YSUtil_ChooseFolder_Display(hWnd, YSUtil_GetHelpForControl(m_langStrings, 286), True, "")
 
         If strDestinationPath <> "" Then
             txtDOSDestinationPath.Text = strDestinationPath
@@ -294,7 +294,7 @@ HandleError:
 
         ' Must run before AutomaticMode is saved. A missing key reads as "0", so the first time
         ' automatic mode is turned on also triggers the warning shown after saving.
-        If chkAutomatic.CheckState = CheckState.Checked And CBool(GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "AutomaticMode", "0")) = CBool(False) Then
+        If chkAutomatic.CheckState = CheckState.Checked And CBool(GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "AutomaticMode", "0")) = False Then
             m_needToWarn = True
         End If
         SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "AutomaticMode", chkAutomatic.CheckState)
@@ -313,7 +313,7 @@ HandleError:
 
         ' If the user declines to create the folder, the path is still saved.
         If Not My.Computer.FileSystem.DirectoryExists(strDirDelimiter) Then
-            btnReturned = MsgBox(YSUtil_GetHelpForControl(m_langStrings, CStr(196)) & strDirDelimiter & YSUtil_GetHelpForControl(m_langStrings, CStr(197)), 4, YSUtil_GetHelpForControl(m_langStrings, CStr(198)))
+            btnReturned = MsgBox(YSUtil_GetHelpForControl(m_langStrings, 196) & strDirDelimiter & YSUtil_GetHelpForControl(m_langStrings, 197), MsgBoxStyle.YesNo, YSUtil_GetHelpForControl(m_langStrings, 198))
             If btnReturned = MsgBoxResult.Yes Then
                 YSUtil_MakeFullPath(strDirDelimiter)
             End If
@@ -343,7 +343,7 @@ HandleError:
         End If
 
         If Not My.Computer.FileSystem.DirectoryExists(strDirDelimiter) Then
-            btnReturned = MsgBox(YSUtil_GetHelpForControl(m_langStrings, CStr(196)) & strDirDelimiter & YSUtil_GetHelpForControl(m_langStrings, CStr(197)), 4, YSUtil_GetHelpForControl(m_langStrings, CStr(198)))
+            btnReturned = MsgBox(YSUtil_GetHelpForControl(m_langStrings, 196) & strDirDelimiter & YSUtil_GetHelpForControl(m_langStrings, 197), MsgBoxStyle.YesNo, YSUtil_GetHelpForControl(m_langStrings, 198))
             If btnReturned = MsgBoxResult.Yes Then
                 YSUtil_MakeFullPath(strDirDelimiter)
             End If
@@ -381,7 +381,7 @@ HandleError:
         SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PrintWanted", chkPrintWanted.CheckState)
 
         If m_needToWarn = True Then
-            MsgBox(YSUtil_GetHelpForControl(m_langStrings, CStr(199)), vbMsgBoxSetForeground, "Save As PDF")
+            MsgBox(YSUtil_GetHelpForControl(m_langStrings, 199), vbMsgBoxSetForeground, "Save As PDF")
             m_needToWarn = False
         End If
 

@@ -56,13 +56,13 @@ Partial Public Class UC1
         m_synchronizeFolderList = New Dictionary(Of String, CFolder)
 
         For FolderIndex = 0 To folderCount - 1
-            theFolderName = CStr(GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderName" & CStr(FolderIndex), "Not Found"))
+            theFolderName = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderName" & FolderIndex, "Not Found")
             ' "Not Found" is the missing-value marker. A gap at one index skips that folder only,
             ' and the loop still runs to folderCount - 1.
             If theFolderName <> "Not Found" Then
-                theFolderEntryId = CStr(GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderEntryId" & CStr(FolderIndex), "Not Found"))
-                theFolderStoreId = CStr(GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderStoreId" & CStr(FolderIndex), "Not Found"))
-                theFolderFullPath = CStr(GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderFullPath" & CStr(FolderIndex), "Not Found"))
+                theFolderEntryId = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderEntryId" & FolderIndex, "Not Found")
+                theFolderStoreId = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderStoreId" & FolderIndex, "Not Found")
+                theFolderFullPath = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderFullPath" & FolderIndex, "Not Found")
                 ' A folder is listed and synchronized only if it has an EntryId. StoreId and
                 ' FullPath may still be "Not Found".
                 If theFolderEntryId <> "Not Found" Then
@@ -82,11 +82,11 @@ Partial Public Class UC1
                         If theFolderFullPath <> "Not Found" Then
                             needSaveFolder = False
                             theSaveManager = New SaveAsPDF.SaveAsPDFShared.CSaveManager
-                            theOutlookApplication = CType(m_host.OutlookApplication, Microsoft.Office.Interop.Outlook.Application)
+                            theOutlookApplication = m_host.OutlookApplication
                             theSaveManager.CheckAndFixFolder(theFolder, needSaveFolder, theFolderFullPath, theOutlookApplication)
                             If needSaveFolder Then
-                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderEntryId" & CStr(FolderIndex), theFolder.EntryId)
-                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderStoreId" & CStr(FolderIndex), theFolder.StoreId)
+                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderEntryId" & FolderIndex, theFolder.EntryId)
+                                SaveSetting(YSUtil_GetAppTitle, "SaveAsPDF", "FolderStoreId" & FolderIndex, theFolder.StoreId)
                             End If
                         End If
                     End If
@@ -103,7 +103,7 @@ Partial Public Class UC1
 
         lastLineNumber = 6
         'get setting for which folders we will save down the rule
-        theFolderName = CStr(GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "SaveAll", "1"))
+        theFolderName = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "SaveAll", "1")
         If theFolderName = "1" Then
             optFilteringRuleSaveAll.Checked = True
         Else
@@ -153,7 +153,7 @@ Partial Public Class UC1
 
         lastLineNumber = 26
         'get setting for what we should do after saving as asked by user
-        theFolderName = CStr(GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "PostProcess", "1"))
+        theFolderName = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "PostProcess", "1")
         If theFolderName = "0" Then
             optPostProcessMarkAsRead.Checked = True
         Else
@@ -271,7 +271,7 @@ Partial Public Class UC1
 
 Error_Handler:
         ' The message includes the checkpoint, so a report shows which block failed.
-        Dim lastError As String = "Error occurred.  Reason: " & Err.Description & "  LastLineNumber: " & CStr(lastLineNumber)
+        Dim lastError As String = "Error occurred.  Reason: " & Err.Description & "  LastLineNumber: " & lastLineNumber
         YSUtil_MsgBox(lastError, MsgBoxStyle.OkOnly, "SaveAsPDF.LoadValues")
     End Sub
 #End Region
