@@ -196,10 +196,10 @@ Namespace Global.SaveAsPDF.SaveAsPDFShared
             Return document
         End Function
 
-        ''' <summary>A page of the paper size chosen (PaperSize: 7 is A4, else Letter).</summary>
+        ''' <summary>A page of the paper size chosen (PaperSize: A4 or else Letter, as WdPaperSize numbers).</summary>
         Private Shared Function NewPage(ByVal document As PdfDocument) As PdfPage
             Dim page As PdfPage = document.AddPage()
-            page.Size = If(GetSetting(YSUtil_GetAppTitle(), Section, "PaperSize", "2") = "7", PdfSharpCore.PageSize.A4, PdfSharpCore.PageSize.Letter)
+            page.Size = If(GetSetting(YSUtil_GetAppTitle(), Section, "PaperSize", CStr(Word.WdPaperSize.wdPaperLetter)) = CStr(Word.WdPaperSize.wdPaperA4), PdfSharpCore.PageSize.A4, PdfSharpCore.PageSize.Letter)
             Return page
         End Function
 

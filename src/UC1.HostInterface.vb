@@ -407,9 +407,9 @@ HandleError:
         SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PrintStatusSuccess", cboPrintEmailStatus.Text)
         ' A4 is stored as 7; any other paper size is stored as 2.
         If optPaperSizeA4.Checked = True Then
-            SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PaperSize", 7)
+            SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PaperSize", CStr(Word.WdPaperSize.wdPaperA4))
         Else
-            SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PaperSize", 2)
+            SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PaperSize", CStr(Word.WdPaperSize.wdPaperLetter))
         End If
 
         SaveSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "DOSCommand", cboDOSCommands.Text)

@@ -177,7 +177,7 @@ Partial Public Class UC1
         lastLineNumber = 40
         'get setting for hotkey
         chkEnableHotkey.CheckState = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "HotkeyEnabled", "0")
-        lblHotkey.Text = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "HotkeyKeystroke", "114")
+        lblHotkey.Text = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "HotkeyKeystroke", CInt(Keys.F3).ToString)
         ' m_hotkeyKeystroke is derived from the label text, so the two must change together.
         m_hotkeyKeystroke = YSUtil_ConvertToHotkey(lblHotkey.Text)
 

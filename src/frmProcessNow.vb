@@ -49,7 +49,7 @@ Friend Class frmProcessNow
         If (New ElnetoShared.CExtendedMAPIProperties).PickOutlookFolders(m_olApp, False, m_synchronizeFolderList, YSUtil_GetHelpForControl(m_langStrings, 184), "") Then LoadIt()
         Exit Sub
 HandleError:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "SaveAsPDF.ProcessNow.ChooseSingleFolder")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "SaveAsPDF.ProcessNow.ChooseSingleFolder")
         Err.Clear()
     End Sub
     Private Sub cmdMultiFolders_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMultiFolder.Click
@@ -57,7 +57,7 @@ HandleError:
         If (New ElnetoShared.CExtendedMAPIProperties).PickOutlookFolders(m_olApp, True, m_synchronizeFolderList, YSUtil_GetHelpForControl(m_langStrings, 184), "") Then LoadIt()
         Exit Sub
 HandleError:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, 0, "SaveAsPDF.ProcessNow.ChooseMultiFolder")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "SaveAsPDF.ProcessNow.ChooseMultiFolder")
         Err.Clear()
     End Sub
     Private Sub InitializeIt()
@@ -177,7 +177,7 @@ HandleError:
         Dim folderCount As Integer = m_synchronizeFolderList.Count
         lastLineNumber = 24
         If folderCount = 0 Then
-            MsgBox(YSUtil_GetHelpForControl(m_langStrings, 185), 0, "Save As PDF")
+            MsgBox(YSUtil_GetHelpForControl(m_langStrings, 185), MsgBoxStyle.OkOnly, "Save As PDF")
             WriteToLog("ProcessNow", "No Outlook folders chosen")
             m_engine.YSSendMessageToModule("EngineQueue", "SaveAsPDF; Status:Ready")
             m_promptToSave = GetSetting(YSUtil_GetAppTitle(), "SaveAsPDF", "PromptToSave", "1")
@@ -401,7 +401,7 @@ HandleError:
         cmdOK.Enabled = True
         m_saveManager = Nothing
 
-        YSUtil_MsgBox("Error occurred.  LastLineNumber: " & lastLineNumber & ";  Reason: " & Err.Description, 0, "ProcessNow")
+        YSUtil_MsgBox("Error occurred.  LastLineNumber: " & lastLineNumber & ";  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "ProcessNow")
     End Sub
 
     ''' <summary>
@@ -528,10 +528,10 @@ exitFun:
 
 #Region "Special Keys"
     Private Sub frmProcessNow_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
-        ' Escape (27) closes the form. A character that becomes 0 is marked handled so it goes no
+        ' Escape closes the form. A character that becomes 0 is marked handled so it goes no
         ' further.
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 27 Then Me.Close()
+        If KeyAscii = Keys.Escape Then Me.Close()
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
             eventArgs.Handled = True
