@@ -271,8 +271,7 @@ Partial Public Class UC1
 
 Error_Handler:
         ' The message includes the checkpoint, so a report shows which block failed.
-        Dim lastError As String = "Error occurred.  Reason: " & Err.Description & "  LastLineNumber: " & lastLineNumber
-        YSUtil_MsgBox(lastError, MsgBoxStyle.OkOnly, "SaveAsPDF.LoadValues")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description & "  LastLineNumber: " & lastLineNumber, MsgBoxStyle.OkOnly, "SaveAsPDF.LoadValues")
     End Sub
 #End Region
 

@@ -198,7 +198,6 @@ Partial Public Class UC1
         Dim sChosenFolder As String
         Dim hwndMessageBoxParent As Integer   ' a handle to the window that will be the owner of any dialog that may be displayed
         Dim sPrefFolder As String
-        Dim sMessage As String
 
         ' If no folder has been saved yet, the dialog starts in the application data folder.
         sPrefFolder = GetSetting(YSUtil_GetAppTitle, "SaveAsPDF", "AttachmentsSavePath", YSUtil_GetAppDataFolder(False))
@@ -226,8 +225,7 @@ Partial Public Class UC1
         Exit Sub
 
 ErrorHandler:
-        sMessage = "Error occurred.  Reason: " & Err.Description
-        YSUtil_MsgBox(sMessage, , "SaveAsPDF.cmdSaveAttachmentsFolder_Click")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, , "SaveAsPDF.cmdSaveAttachmentsFolder_Click")
         Exit Sub
 
     End Sub

@@ -306,10 +306,7 @@ HandleError:
                                     End If
 
                                     lastLineNumber = 50
-                                    Dim exceptionFolder As Microsoft.Office.Interop.Outlook.Folder
-                                    exceptionFolder = GetExceptionFolder()
-
-                                    m_saveManager.MoveTheEmail(olMail, exceptionFolder)
+                                    m_saveManager.MoveTheEmail(olMail, GetExceptionFolder())
                                 Else
                                     WriteToLog("ProcessNow", "Successfully saved incoming email: " & olMail.Subject)
                                     ' Queue printing of this incoming if desired.
@@ -411,8 +408,6 @@ HandleError:
     Private Function GetExceptionFolder() As Microsoft.Office.Interop.Outlook.Folder
         On Error GoTo HandleError
 
-        Dim ExceptionFolder As Microsoft.Office.Interop.Outlook.Folder = Nothing
-
         Dim move_wanted As Integer = GetSetting(YSUtil_GetAppTitle, _
                                                    "SaveAsPDF", "ExceptionMoveWanted", "0")
 
@@ -422,8 +417,7 @@ HandleError:
             Dim select_storeid As String = GetSetting(YSUtil_GetAppTitle, _
                                                     "SaveAsPDF", "ExceptionFolderStoreId", "")
             If select_entryid <> "" Then
-                ExceptionFolder = m_engine.YSGetFolder(select_entryid, select_storeid)
-                GetExceptionFolder = ExceptionFolder
+                GetExceptionFolder = m_engine.YSGetFolder(select_entryid, select_storeid)
             End If
         End If
 

@@ -39,7 +39,6 @@ Friend Class frmRenameOptions
         ' the one that gets stored.
         Dim strFormat As String = cboDateFormat.Text & " " & cboTimeFormat.Text
         Dim strTest As String
-        Dim result As MsgBoxResult
         ' Error trapping stays on for the rest of the method; clearing first means only a failure
         ' from ToString is reported.
         On Error Resume Next
@@ -49,9 +48,9 @@ Friend Class frmRenameOptions
         ' as text and still report valid.
         strTest = Now.ToString(strFormat)
         If Err.Number <> 0 Then
-            result = MsgBox("This is an invalid format.  Please refer to the help file to learn about the different formats.", MsgBoxStyle.OkOnly, "Invalid Format")
+            MsgBox("This is an invalid format.  Please refer to the help file to learn about the different formats.", MsgBoxStyle.OkOnly, "Invalid Format")
         Else
-            result = MsgBox("This is a valid format.  Current date and time in that format: " & strTest, MsgBoxStyle.OkOnly, "Valid Format")
+            MsgBox("This is a valid format.  Current date and time in that format: " & strTest, MsgBoxStyle.OkOnly, "Valid Format")
         End If
         Err.Clear()
 
